@@ -171,7 +171,7 @@ Public Class KeisanJV
        ''' With CapitalOr the two equity figures are averaged and floored, e.g. 1001 and 2000 give
        ''' 1500. junCapitals must then hold at least two entries. Otherwise only the first is used.
        ''' </summary>
-       Protected Function GetJikoshihon(ByVal c As KeisanHoujin) As Int64
+       Protected Overloads Function GetJikoshihon(ByVal c As KeisanHoujin) As Int64
            Dim nCapital As Int64 = 0
            Dim keisan As KeisanHoujin = c
            Dim junCapitals As List(Of Int64) = keisan.JunShisanGoukei()

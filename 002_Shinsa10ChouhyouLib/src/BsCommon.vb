@@ -154,6 +154,11 @@ Public Class BsCommon
         Finally
         End Try
     End Function
+
+    '既定値0のInteger
+    Public Function bsVal(ByVal vVal As Object) As Integer
+        Return bsVal(vVal, 0)
+    End Function
 #End Region
 
     ''' <summary>
@@ -598,6 +603,11 @@ Public Class BsCommon
 
         Catch ex As Exception
         End Try
+    End Function
+
+    'Doubleの時
+    Public Function ConvNumberToStrAry(ByVal dblNumber As Double, ByVal intKeta As Integer, Optional ByVal MaeMoji As String = "") As String()
+        Return ConvNumberToStrAry(CLng(dblNumber), intKeta, MaeMoji)
     End Function
 
     ''' <summary>

@@ -103,13 +103,13 @@ Partial Public Class ChouhyouPrintOut
     Private Sub SetData法人_貸借対照表1()
         Dim cs As New ChouhyouStruct
         Try
-            Dim w As TALBETOR.D_ShinsaSelect.Common.BsCommon.WAREKI
+            Dim w As BsCommon.WAREKI
             With PrintDataTate(intPageNumberTate)
                 ' A ShinsaCode above 0 is the test for a loaded section. When it is 0 or less, the
                 ' date and company name stay at the "" set by GetData.
                 If ShinsaData.ShinsaTouroku.ShinsaCode > 0 Then
                     With .HoujinTaishakuTaishouHyou1
-                        w = New TALBETOR.D_ShinsaSelect.Common.BsCommon.WAREKI()
+                        w = New BsCommon.WAREKI()
                         ' When the KeieiKiboJoukyou section is loaded, its SyuuryouDate is used.
                         ' Otherwise the page falls back to KessanDate, and the second argument to
                         ' Set年月日空対応 differs between the two cases.

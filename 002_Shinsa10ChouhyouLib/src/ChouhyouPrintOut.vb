@@ -88,6 +88,8 @@ Partial Public Class ChouhyouPrintOut
     Public Bool技能者名簿 As Boolean = False
 
     Private cc As New BsCommon
+    '用紙の向き（縦）
+    Private Const PORTRAIT As Boolean = False
     '申請コード 
     Private _ShinsaCode As Integer
     Public Property ShinsaCode() As Integer

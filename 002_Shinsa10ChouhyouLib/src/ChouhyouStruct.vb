@@ -131,6 +131,13 @@ Public Class ChouhyouStruct
     Public Const REP_北海道_法人_損益計算書1 As String = "report\北海道_法人_損益計算書1.rpr"
     Public Const REP_北海道_法人_損益計算書2 As String = "report\北海道_法人_損益計算書2.rpr"
 
+    '株主資本等変動計算書の行の種類（ShihonHendou.Type / ShihonHendouTate.Type）
+    Public Enum ShihonHendou
+        C_Yokin1_Zen = 4
+        C_Deli_Sono1 = 10
+        C_Deli_Sono2 = 11
+    End Enum
+
     ''' <summary>
     ''' Values are explicit and grouped by report family. VB accepts duplicate enum values, and two
     ''' members sharing a number would match the same Case in GetChouhyouTypeToReportFileName. A new

@@ -7,6 +7,12 @@ Imports System.Data.SqlServerCe
 ''' </summary>
 Public Class DbTableShinsaTouroku
     Inherits ShinsaDataCls
+    '法人個人区分（HoujinKojin）
+    Public Enum eHoujinKojin
+        Houjin = 0
+        Kojin = 1
+        Renketsu = 2
+    End Enum
     ''' <summary>
     ''' The single table name that every SELECT, INSERT, UPDATE and DELETE built by this class uses.
     ''' </summary>

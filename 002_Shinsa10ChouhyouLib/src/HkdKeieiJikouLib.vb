@@ -105,7 +105,7 @@ Public Class HkdKeieiJikouLib
     ''' </summary>
     Public Function GetChiikiName(ByVal code As String) As String
 
-        Dim dbCls As New ShinsaDbLib.ShinsaDbLib()
+        Dim dbCls As New ShinsaDbLib()
         Dim retStr As String = ""
 
 

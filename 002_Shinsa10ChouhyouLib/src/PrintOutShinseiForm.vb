@@ -594,7 +594,7 @@ Public Class PrintOutShinseiForm
 
                 ' A GenkaFlag of 1 means an amount was saved. It is shown with separators, e.g.
                 ' 1234567 becomes "1,234,567".
-                If .DataShinsa10.FormPrintInfo.GenkaFlag() = 1 Then
+                If .DataShinsa10.FormPrintInfo.GenkaFlag = 1 Then
                     cbGenka.Checked = True
                     tbGenka.Enabled = True
                     tbGenka.Text = Format(.DataShinsa10.FormPrintInfo.GenkaGaku, "#,##0")
@@ -712,12 +712,12 @@ Public Class PrintOutShinseiForm
                 ' the full address line.
                 Str都道府県 = o地域.Get名称In都道府県(.DataShinsa10.KeieiKiboJoukyou.CityCode)
 
-                Str住所 = Str都道府県 & .DataShinsa10.KeieiKiboJoukyou.Address()
+                Str住所 = Str都道府県 & .DataShinsa10.KeieiKiboJoukyou.Address
 
                 ' This builds three lines: postcode and address, then the trade name, then the
                 ' representative's surname and given name. Lines two and three are indented with a
                 ' full-width space.
-                Str申請者 = Str申請者 & .DataShinsa10.KeieiKiboJoukyou.PostCode() & " " & Str住所 & vbCrLf
+                Str申請者 = Str申請者 & .DataShinsa10.KeieiKiboJoukyou.PostCode & " " & Str住所 & vbCrLf
                 Str申請者 = Str申請者 & "　" & .DataShinsa10.KeieiKiboJoukyou.Syougou & vbCrLf
                 Str申請者 = Str申請者 & "　" & .DataShinsa10.KeieiKiboJoukyou.DaihyouSei & "　" & .DataShinsa10.KeieiKiboJoukyou.DaihyouMei
 

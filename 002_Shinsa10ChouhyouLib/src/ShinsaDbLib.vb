@@ -45,7 +45,7 @@ Public Class ShinsaDbLib
     Private _sql As String
 
     Private _Where As String = ""             'Where文字列
-    Public ResultData As New DataSet() '取得データセット
+    Public Property ResultData As New DataSet() '取得データセット
     Public ResultTable As DataTable  '取得データセット
 
     Public Property ErrMsg() As String

@@ -156,7 +156,6 @@ Partial Public Class Sinsa10PreviewForm
 #End Region
 
 
-    Private Property PageNo As Integer
 
     ''' <summary>
     ''' Maps an input-data template path to its forecast template. Matching is exact on the whole

@@ -4,7 +4,6 @@ Partial Public Class Sinsa10PreviewForm
     ''' <summary>
     ''' 90.ビルド区分定数
     ''' </summary>
-    Public Property IsSimulationMode As Boolean
 
 #Region "帳票設定"
 

@@ -16,8 +16,6 @@ Partial Public Class ShinsaFormExcelSetupReports
     Dim xlSheet05 As Object
     Dim xlSheet00 As Object
 
-    Private _MyShinsaCode As Integer = 0
-    Private _MySoftNameVer As String = ""
 
     ''' <summary>
     ''' Writes the report sheets into the workbook at filePath. isHoujin picks the corporation or

@@ -1,0 +1,69 @@
+' Stand-in for Musashi.RprtNET.PrintControl, a report renderer (with its .rpr layout files) that can't
+' be had here. A renderer is not rebuilt: this control keeps the texts and table cells that the code
+' sets and prints them as a plain list on the page, under the layout's name.
+Namespace Musashi.RprtNET
+
+    Public Class PrintControl
+
+        Private _layout As String = ""
+        Private ReadOnly _items As New List(Of KeyValuePair(Of String, String))
+        Private _drawn As Graphics
+
+        ''' <summary>Remembers the layout's name and clears the page; the .rpr file itself isn't read.</summary>
+        Public Sub OpenFile(ByVal fileName As String)
+            _layout = If(fileName, "").Replace("\"c, "/"c)
+            _layout = _layout.Substring(_layout.LastIndexOf("/"c) + 1)
+            _items.Clear()
+            _drawn = Nothing
+        End Sub
+
+        Public Sub SetText(ByVal objectName As String, ByVal text As String)
+            Put(objectName, text)
+        End Sub
+
+        Public Sub SetTableCellText(ByVal tableName As String, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
+            Put(tableName & "(" & row & "," & col & ")", text)
+        End Sub
+
+        Public Sub SetTableCellText(ByVal tableName As String, ByVal cellName As String, ByVal text As String)
+            Put(tableName & "." & cellName, text)
+        End Sub
+
+        ' A name set again keeps its place and takes the new text.
+        Private Sub Put(ByVal name As String, ByVal text As String)
+            name = If(name, "")
+            Dim i As Integer = _items.FindIndex(Function(p) p.Key = name)
+            Dim item As New KeyValuePair(Of String, String)(name, If(text, ""))
+            If i < 0 Then _items.Add(item) Else _items(i) = item
+            _drawn = Nothing
+        End Sub
+
+        ''' <summary>A rectangle on the page for a named object: the lower half of the printable area.</summary>
+        Public Function GetRectangle(ByVal g As Graphics, ByVal objectName As String) As RectangleF
+            Dim area As RectangleF = If(g Is Nothing, New RectangleF(0, 0, 800, 1100), g.VisibleClipBounds)
+            Return New RectangleF(area.Left + area.Width * 0.1F, area.Top + area.Height * 0.55F, area.Width * 0.8F, area.Height * 0.35F)
+        End Function
+
+        ''' <summary>Draws the layout's name and every text set, once per page however often it is called.</summary>
+        Public Sub PrintPage(ByVal g As Graphics)
+            If g Is Nothing OrElse g Is _drawn Then Return
+            _drawn = g
+            Using font As New Font(FontFamily.GenericSansSerif, 7.0F), bold As New Font(FontFamily.GenericSansSerif, 9.0F, FontStyle.Bold)
+                Dim area As RectangleF = g.VisibleClipBounds
+                Dim lineHeight As Single = font.GetHeight(g)
+                Dim columns As Integer = 3
+                Dim columnWidth As Single = area.Width / columns
+                g.DrawString(_layout, bold, Brushes.Black, area.Left + 10, area.Top + 10)
+                Dim top As Single = area.Top + 14 + bold.GetHeight(g)
+                Dim rows As Integer = Math.Max(1, CInt(Math.Floor((area.Bottom - top) / lineHeight)))
+                For i As Integer = 0 To _items.Count - 1
+                    Dim x As Single = area.Left + 10 + columnWidth * ((i \ rows) Mod columns)
+                    Dim y As Single = top + lineHeight * (i Mod rows)
+                    g.DrawString(_items(i).Key & ": " & _items(i).Value, font, Brushes.Black, New RectangleF(x, y, columnWidth - 10, lineHeight))
+                Next
+            End Using
+        End Sub
+
+    End Class
+
+End Namespace
