@@ -341,11 +341,9 @@ Partial Public Class ChouhyouPrintOut
                 End If
             Next iU
 
-            ' Fix truncates, so 45 counted entries give 1 full page here.
+            ' Ceiling division of the counted entries: 45 give 2 pages, 60 give 2.
             intPageCount = CInt(Fix(intCount / intRowCount))
-            ' The extra page depends on the list's upper bound. An upper bound of 45 adds one
-            ' page, and 60 adds none.
-            intPageCount = intPageCount + IIf(UBound(Me.ShinsaData.GijutusyaList) Mod intRowCount = 0, 0, 1)
+            intPageCount = intPageCount + IIf(intCount Mod intRowCount = 0, 0, 1)
 
             If intPageCount > 0 Then
 
