@@ -117,3 +117,39 @@ CREATE TABLE IF NOT EXISTS [tblPosData] (
     [SskHtn] FLOAT
 );
 CREATE INDEX IF NOT EXISTS [IX_tblPosData_key] ON [tblPosData] ([CkuCod], [KosCod]);
+
+
+-- ---- statistics rows: a PLAIN MADE-UP SET, not real survey data ----
+-- It only gives every region (0 = 全国, 1..47), size band (KBNCOD 1..5), rank (1..100) and work type (KosCod 10..290)
+-- that the code looks up a row, so that the analyses compute. Values run linearly between plain bounds
+-- (the Y indicators between the review standard's upper and lower limits).
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 99)
+INSERT INTO [SogoRanku]
+SELECT c.i, r.i + 1,
+       400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10, 400 + r.i * 10,
+       400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12,
+       400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12, 400 + r.i * 12,
+       400 + r.i * 8, 300 + r.i * 10, 450 + r.i * 8
+FROM n c, n r WHERE c.i <= 47;   -- Juni 100 is the top (the reports read rank 100 as 上位1%)
+
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 99)
+INSERT INTO [TBLKJKJUNI]
+SELECT c.i, r.i + 1, round(1200 - r.i * 800.0 / 99, 1),
+       round(-0.3 + r.i * 5.4 / 99, 2), round(0.9 + r.i * 17.1 / 99, 2), round(63.6 - r.i * 57.1 / 99, 2), round(5.1 - r.i * 13.6 / 99, 2),
+       round(350.0 - r.i * 426.5 / 99, 2), round(68.5 - r.i * 137.1 / 99, 2), round(15.0 - r.i * 25.0 / 99, 2), round(100.0 - r.i * 103.0 / 99, 2)
+FROM n c, n r WHERE c.i <= 47;   -- JUNI 1 is the top; Y1 and Y2 rank better when lower
+
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 47)
+INSERT INTO [tblKjkHeikin]
+SELECT c.i, b.i, 1.0, 5.0, 25.0, 2.0, 120.0, 30.0, 0.2 * b.i, 0.5 * b.i
+FROM n c, n b WHERE b.i BETWEEN 1 AND 5;
+
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 47)
+INSERT INTO [tblDbHen]
+SELECT c.i, s.i * 100, k.i * 10, s.i * 100, s.i * 100, s.i * 100, s.i * 100, s.i * 100
+FROM n c, n k, n s WHERE k.i BETWEEN 1 AND 29 AND s.i <= 20;
+
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 47)
+INSERT INTO [tblPosData]
+SELECT c.i, k.i * 10, p.i * p.i * 20000, 500 + p.i * 100, 500 + p.i * 120, 600 + p.i * 60, 600 + p.i * 80, 500 + p.i * 100, 600 + p.i * 50
+FROM n c, n k, n p WHERE c.i >= 1 AND k.i BETWEEN 1 AND 29 AND p.i BETWEEN 1 AND 5;
