@@ -76,7 +76,7 @@ Public Class DbTableCopyCls
                 If TranCls.ExecSqls() Then
                     OK = True
                 Else
-                    Throw New Exception(TranCls.ErrMsg)
+                    Throw New Exception(TranCls.db.ErrMsg)
                 End If
             End If
 
@@ -264,7 +264,7 @@ Public Class DbTableCopyCls
                 OK = True
             Else
                 ' Rethrown so the Catch stores ExecSqls's message in ErrMsg while OK stays False.
-                Throw New Exception(TranCls.ErrMsg)
+                Throw New Exception(TranCls.db.ErrMsg)
             End If
 
         Catch ex As Exception
@@ -651,10 +651,8 @@ Public Class DbTableCopyCls
         Dim kc As DbTableTyukihyo1
         kc = New DbTableTyukihyo1
         Try
-            ' Key set through the property before the parameterless GetData, as in
-            ' GetCopyKanseiKoujiGenkaUtiwake.
             kc.ShinsaCode = Me.ShinsaCodeOld
-            If kc.GetData() = True Then
+            If kc.GetData(Me.ShinsaCodeOld) = True Then
                 kc.DataTyukihyo1Data.ShinsaCode = Me.ShinsaCodeNew
                 ret = kc.GetSqlInsert()
             End If

@@ -101,6 +101,28 @@ Public Class DbTableIninjou
     End Function
 
 
+    ''' <summary>
+    ''' Insert文を取得（複写用）。KoushinDate は現在時刻。
+    ''' </summary>
+    Public Shadows Function GetSqlInsert() As String
+        GetSqlInsert = ""
+        Try
+            db.Clear()
+            db.AddFrom(TableName)
+            db.AddInsert("ShinsaCode", DataIninjouData.ShinsaCode)
+            db.AddInsert("Jimusyo", DataIninjouData.Jimusyo)
+            db.AddInsert("Jyusyo", DataIninjouData.Jyusyo)
+            db.AddInsert("Shimei", DataIninjouData.Shimei)
+            db.AddInsert("TourokuNo", DataIninjouData.TourokuNo)
+            db.AddInsert("Tel", DataIninjouData.Tel)
+            db.AddInsert("Fax", DataIninjouData.Fax)
+            db.AddInsert("KoushinDate", Now())
+            db.AddInsert("OutSelect1", DataIninjouData.OutSelect1)
+            db.AddInsert("OutSelect2", DataIninjouData.OutSelect2)
+            GetSqlInsert = db.InsertFromValue()
+        Catch ex As Exception
+        End Try
+    End Function
 #End Region
 
 End Class

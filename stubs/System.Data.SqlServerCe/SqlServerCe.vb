@@ -19,6 +19,7 @@ Namespace System.Data.SqlServerCe
         Implements IDisposable
 
         Private _inner As SqliteConnection
+        Private _file As String
         Friend Transaction As SqlCeTransaction
 
         Public Property ConnectionString As String = ""
@@ -46,21 +47,21 @@ Namespace System.Data.SqlServerCe
             End Get
         End Property
 
-        ' Password and Persist Security Info are left out: the files are plain SQLite files.
+        ' Password and Persist Security Info are left out: the files are plain SQLite files. A missing
+        ' file fails here; the SQLite handle itself opens with the first command, so the many
+        ' connections that the callers open and never use hold no file.
         Public Sub Open()
             Dim file As String = DataSource
             If Not IO.File.Exists(file) Then
                 Throw New SqlCeException("The database file cannot be found. Check the path to the database. [ Data Source = " & file & " ]")
             End If
-            _inner = New SqliteConnection("Data Source=" & file & ";FailIfMissing=True;Default Timeout=30")
-            _inner.Open()
-            Using cmd As New SqliteCommand("PRAGMA busy_timeout=30000", _inner)
-                cmd.ExecuteNonQuery()
-            End Using
+            _file = file
         End Sub
 
         Public Sub Close()
             If _inner IsNot Nothing Then _inner.Close()
+            _inner = Nothing
+            _file = Nothing
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -78,7 +79,14 @@ Namespace System.Data.SqlServerCe
 
         Friend ReadOnly Property Inner As SqliteConnection
             Get
-                If _inner Is Nothing Then Throw New SqlCeException("The connection is not open.")
+                If _file Is Nothing Then Throw New SqlCeException("The connection is not open.")
+                If _inner Is Nothing Then
+                    _inner = New SqliteConnection("Data Source=" & _file & ";FailIfMissing=True")
+                    _inner.Open()
+                    Using cmd As New SqliteCommand("PRAGMA busy_timeout=30000", _inner)
+                        cmd.ExecuteNonQuery()
+                    End Using
+                End If
                 Return _inner
             End Get
         End Property
