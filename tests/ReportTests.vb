@@ -230,6 +230,27 @@ Public Class ReportTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub PrintScreen_ScoreNotice()
+        StoreReview()
+        TestDb.Exec(User, "INSERT INTO KanseiKoujidaka (ShinsaCode, MotoukeFlag, KousyuCode, ShinseiFlg, Tyokuzen3, KijunMae, Kijun) " &
+                          "VALUES (1, 0, 10, 1, 0, 400000, 500000), (1, 1, 10, 1, 0, 200000, 300000)")
+        Dim pages = PrintScreen(OpenDialog(), "CB総合評定値通知書")
+        Assert.Equal({T.C_SougouHyouteitiTuutisho}, Types(pages))
+        Dim calc = New Shinsa10CalcLib.KeisanFactory().GetKeisanClass(1)
+        calc.CalcALL()
+        Assert.True(calc.P(10) > 0)
+        With pages(0).SougouHyouteitiTuutisho
+            Assert.Equal("450,000", .Hyou1KanseikoujidakaNnenHeikin(0))
+            Assert.Equal(Format(calc.X1(10), "#,##0"), .Hyou1KanseikoujidakaHyoutenValX1(0))
+            Assert.Equal(Format(calc.P(10), "#,##0"), .Hyou1SougouHyouteitiValP(0))
+            Assert.Equal(Format(calc.X2, "#,##0"), .Hyou2HyoutenX2)
+            Assert.Equal(Format(calc.W, "#,##0"), .Hyou3HyoutenW)
+            Assert.Equal("", .Hyou1SougouHyouteitiValP(1))
+        End With
+        Assert.Empty(Messages)
+    End Sub
+
     ' ---- R9 the preview window ----
 
     <Fact>
