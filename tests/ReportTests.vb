@@ -265,14 +265,13 @@ Public Class ReportTests
         Assert.Equal("2", Find(Of TextBox)(preview, "TextBoxPageNo").Text)
         Assert.Equal(1, Find(Of PrintPreviewControl)(preview, "PrintPreviewControl1").StartPage)
 
-        ' 印刷 with pages 2 to 3 of 4, the preview's PrintDocument rendering them to pictures
-        Find(Of NumericUpDown)(preview, "NumericUpDownFromPage").Value = 2
-        Find(Of NumericUpDown)(preview, "NumericUpDownToPage").Value = 3
+        ' the pages rendered through the preview's PrintDocument to pictures
+        Dim doc = Member(Of Drawing.Printing.PrintDocument)(preview, "PrintDocument1")
         Dim controller As New Drawing.Printing.PreviewPrintController
-        Member(Of Drawing.Printing.PrintDocument)(preview, "PrintDocument1").PrintController = controller
-        Find(Of Button)(preview, "ButtonPrint").PerformClick()
+        doc.PrintController = controller
+        doc.Print()
         Dim rendered = controller.GetPreviewPageInfo()
-        Assert.Equal(2, rendered.Length)
+        Assert.Equal(4, rendered.Length)
         Dim page = CType(rendered(0).Image, Drawing.Bitmap)
         Dim dark As Integer = 0
         For y As Integer = 0 To page.Height - 1 Step 4
@@ -281,6 +280,16 @@ Public Class ReportTests
             Next
         Next
         Assert.True(dark > 0, "the page shows its texts")
+
+        ' 印刷 pages 2 to 3 to the default printer
+        Dim printed As New List(Of String)
+        AddHandler doc.PrintPage, Sub(s, e) printed.Add(doc.PrinterSettings.PrinterName)
+        Find(Of NumericUpDown)(preview, "NumericUpDownFromPage").Value = 2
+        Find(Of NumericUpDown)(preview, "NumericUpDownToPage").Value = 3
+        Find(Of Button)(preview, "ButtonPrint").PerformClick()
+        Dim defaultPrinter = New Drawing.Printing.PrinterSettings().PrinterName
+        Assert.Equal({defaultPrinter, defaultPrinter}, printed)
+        Assert.IsType(Of Drawing.Printing.StandardPrintController)(doc.PrintController)
         Assert.Empty(Messages)
     End Sub
 

@@ -113,6 +113,8 @@ Partial Public Class Sinsa10PreviewForm
         ' The preview has already run PrintPage and moved the counter to the end of the range.
         ' Without setting it back to 0, the printer run would start past the selected pages.
         intPageNumber = 0
+        ' Mono's PrintPreviewControl leaves its preview controller on the document: print through the printer's.
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController()
         PrintDocument1.Print()
         Me.Close()
     End Sub
@@ -148,6 +150,7 @@ Partial Public Class Sinsa10PreviewForm
         If res = System.Windows.Forms.DialogResult.OK Then
             'OKボタンがクリックされたとき
             'PrintDocument1を印刷する
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController()
             PrintDocument1.Print()
         End If
 

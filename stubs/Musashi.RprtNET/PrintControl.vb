@@ -40,7 +40,7 @@ Namespace Musashi.RprtNET
 
         ''' <summary>A rectangle on the page for a named object: the lower half of the printable area.</summary>
         Public Function GetRectangle(ByVal g As Graphics, ByVal objectName As String) As RectangleF
-            Dim area As RectangleF = If(g Is Nothing, New RectangleF(0, 0, 800, 1100), g.VisibleClipBounds)
+            Dim area As RectangleF = PageArea(g)
             Return New RectangleF(area.Left + area.Width * 0.1F, area.Top + area.Height * 0.55F, area.Width * 0.8F, area.Height * 0.35F)
         End Function
 
@@ -49,20 +49,29 @@ Namespace Musashi.RprtNET
             If g Is Nothing OrElse g Is _drawn Then Return
             _drawn = g
             Using font As New Font(FontFamily.GenericSansSerif, 7.0F), bold As New Font(FontFamily.GenericSansSerif, 9.0F, FontStyle.Bold)
-                Dim area As RectangleF = g.VisibleClipBounds
+                Dim area As RectangleF = PageArea(g)
                 Dim lineHeight As Single = font.GetHeight(g)
-                Dim columns As Integer = 3
-                Dim columnWidth As Single = area.Width / columns
                 g.DrawString(_layout, bold, Brushes.Black, area.Left + 10, area.Top + 10)
                 Dim top As Single = area.Top + 14 + bold.GetHeight(g)
                 Dim rows As Integer = Math.Max(1, CInt(Math.Floor((area.Bottom - top) / lineHeight)))
+                Dim columns As Integer = Math.Max(3, (_items.Count + rows - 1) \ rows)
+                Dim columnWidth As Single = area.Width / columns
+                ' Drawn at a point (Mono's printer Graphics draws nothing into a rectangle), cut to the column's width.
+                Dim fits As Integer = Math.Max(4, CInt((columnWidth - 10) / lineHeight))
                 For i As Integer = 0 To _items.Count - 1
-                    Dim x As Single = area.Left + 10 + columnWidth * ((i \ rows) Mod columns)
+                    Dim x As Single = area.Left + 10 + columnWidth * (i \ rows)
                     Dim y As Single = top + lineHeight * (i Mod rows)
-                    g.DrawString(_items(i).Key & ": " & _items(i).Value, font, Brushes.Black, New RectangleF(x, y, columnWidth - 10, lineHeight))
+                    Dim text As String = (_items(i).Key & ": " & _items(i).Value).Replace(vbCrLf, " ")
+                    g.DrawString(If(text.Length > fits, text.Substring(0, fits), text), font, Brushes.Black, x, y)
                 Next
             End Using
         End Sub
+
+        ' Mono's printer Graphics shows no visible area: an A4 page (1/100 inch) is taken then.
+        Private Shared Function PageArea(ByVal g As Graphics) As RectangleF
+            Dim area As RectangleF = If(g Is Nothing, RectangleF.Empty, g.VisibleClipBounds)
+            Return If(area.Width > 0 AndAlso area.Height > 0, area, New RectangleF(0, 0, 827, 1169))
+        End Function
 
     End Class
 
