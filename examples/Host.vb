@@ -8,6 +8,7 @@ Imports Shinsa10ChouhyouLib
 Module Host
 
     Function Main(ByVal args As String()) As Integer
+        Console.OutputEncoding = New Text.UTF8Encoding(False)
         Try
             If args.Length = 3 AndAlso args(0) = "copy" Then
                 Return Copy(CInt(args(1)), CInt(args(2)))
@@ -36,6 +37,10 @@ Module Host
         Dim touroku As New DbTableShinsaTouroku
         If Not touroku.GetData(oldCode) Then
             Console.Error.WriteLine("審査コード " & oldCode & " がありません。")
+            Return 1
+        End If
+        If New DbTableShinsaTouroku().GetData(newCode) Then
+            Console.Error.WriteLine("審査コード " & newCode & " は使われています。")
             Return 1
         End If
         touroku.DataShinsaTourokuData.ShinsaCode = newCode
