@@ -75,18 +75,18 @@ Public Class ExecLib
             ' open book.
             If Not IsNothing(objWorkBook) Then
                 objWorkBook.Close(False)
-                Marshal.ReleaseComObject(objWorkBook)  'ワークブックを解放
+                If Marshal.IsComObject(objWorkBook) Then Marshal.ReleaseComObject(objWorkBook)  'ワークブックを解放
                 objWorkBook = Nothing
             End If
 
             If Not IsNothing(objWorkBooks) Then
-                Marshal.ReleaseComObject(objWorkBooks) 'ワークブック開放
+                If Marshal.IsComObject(objWorkBooks) Then Marshal.ReleaseComObject(objWorkBooks) 'ワークブック開放
                 objWorkBooks = Nothing
             End If
 
             If Not IsNothing(objExcel) Then
                 objExcel.Quit()
-                Marshal.ReleaseComObject(objExcel) 'Excel開放
+                If Marshal.IsComObject(objExcel) Then Marshal.ReleaseComObject(objExcel) 'Excel開放
                 objExcel = Nothing
             End If
 

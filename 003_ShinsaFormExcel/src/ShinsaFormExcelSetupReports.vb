@@ -150,24 +150,24 @@ Partial Public Class ShinsaFormExcelSetupReports
             ' exceptions. Close and Quit run before the references are released.
             If Me.excelBook IsNot Nothing Then Me.excelBook.Close()
             If Me.xlApp IsNot Nothing Then Me.xlApp.Quit()
-            If Me.xlSheet01 IsNot Nothing Then
+            If Me.xlSheet01 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.xlSheet01) Then
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlSheet01)
             End If
-            If Me.xlSheet02 IsNot Nothing Then
+            If Me.xlSheet02 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.xlSheet02) Then
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlSheet02)
             End If
-            If Me.xlSheet03 IsNot Nothing Then
+            If Me.xlSheet03 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.xlSheet03) Then
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlSheet03)
             End If
-            If Me.xlSheet04 IsNot Nothing Then
+            If Me.xlSheet04 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.xlSheet04) Then
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlSheet04)
             End If
-            If Me.xlSheet05 IsNot Nothing Then
+            If Me.xlSheet05 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.xlSheet05) Then
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlSheet05)
             End If
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.excelBook)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.workbooks)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlApp)
+            If Me.excelBook IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.excelBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.excelBook)
+            If Me.workbooks IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.workbooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.workbooks)
+            If Me.xlApp IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(Me.xlApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlApp)
         End Try
 
     End Sub
@@ -205,14 +205,14 @@ Partial Public Class ShinsaFormExcelSetupReports
             If xlSheet.Name = sheetName Then
                 ' Each sheet reference is released before moving on, so looping over the sheets
                 ' leaves no extra COM references behind.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
                 xlSheet = Nothing
                 Return True
             End If
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(xlSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
             xlSheet = Nothing
         Next
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheets)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheets)
         xlSheets = Nothing
 
         Return False
@@ -228,7 +228,7 @@ Partial Public Class ShinsaFormExcelSetupReports
         Catch ex As Exception
             'NOP
         End Try
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(Cell)
+        If System.Runtime.InteropServices.Marshal.IsComObject(Cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Cell)
         Cell = Nothing
     End Sub
     Private Sub SetCellValue(ByVal sheet As Object, ByVal rg As String, _
@@ -262,7 +262,7 @@ Partial Public Class ShinsaFormExcelSetupReports
         ' Clear removes formatting as well as the value.
         Cell = sheet.range(rg)
         Cell.Clear()
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(Cell)
+        If System.Runtime.InteropServices.Marshal.IsComObject(Cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(Cell)
         Cell = Nothing
     End Sub
 

@@ -75,6 +75,9 @@ Public Class ShinsaFormExeclMainForm
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        'ホスト（ExecFormLoad）から審査コードが渡されていなければ、コマンドライン引数で起動
+        If ShinsaCode = 0 Then OldMainForm_Loadf()
+
         Dim Obj As New DbTableShinsaTouroku
 
         Try
