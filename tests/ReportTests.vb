@@ -349,6 +349,20 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Amounts_CommasAndZeros()
+        StoreReview()
+        ' the equity statement's row 1 (Type 4): a zero stays blank there, a loss keeps its sign
+        TestDb.Exec(User, "INSERT INTO ShihonHendou (ShinsaCode, Type, Shihonkin, ShinkabuSyouko, KurikoshiRiekiJouyo) VALUES (1, 4, 10000000, 0, -5000)")
+        Dim pages = PrintScreen(OpenDialog(), "CB株主資本等変動計算書")
+        With pages(0).KabunusiShihonHendouKeisansho
+            Assert.Equal("10,000,000", .Hyou1Shihonkin(1))
+            Assert.Equal("", .Hyou1SinKabusikiMousikomiShoukokin(1))
+            Assert.Equal("-5,000", .Hyou1KurikosiRiekiJouyokin(1))
+            Assert.Equal("", .Hyou1Shihonkin(2))
+        End With
+    End Sub
+
+    <Fact>
     Public Sub Dates_EraAndBlankDate()
         Dim cc As New BsCommon
         Assert.Equal("平成31年4月30日", cc.bsWAREKI(#4/30/2019#).str年月日)
