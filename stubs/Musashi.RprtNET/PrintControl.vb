@@ -67,10 +67,11 @@ Namespace Musashi.RprtNET
             End Using
         End Sub
 
-        ' Mono's printer Graphics shows no visible area: an A4 page (1/100 inch) is taken then.
+        ' Mono's printer Graphics shows no visible area: A4's short side (1/100 inch) both ways is taken then,
+        ' which lies on the page in either orientation.
         Private Shared Function PageArea(ByVal g As Graphics) As RectangleF
             Dim area As RectangleF = If(g Is Nothing, RectangleF.Empty, g.VisibleClipBounds)
-            Return If(area.Width > 0 AndAlso area.Height > 0, area, New RectangleF(0, 0, 827, 1169))
+            Return If(area.Width > 0 AndAlso area.Height > 0, area, New RectangleF(0, 0, 827, 827))
         End Function
 
     End Class
