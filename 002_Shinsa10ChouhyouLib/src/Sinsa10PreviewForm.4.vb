@@ -104,6 +104,7 @@ Partial Public Class Sinsa10PreviewForm
                 PrintControl1.SetTableCellText("TableHyou3", "W1_9JoseiNintei", .SougouHyouteitiTuutisho.Hyou3W1_9JoseiNintei)
                 PrintControl1.SetTableCellText("TableHyou3", "W1_9JisedaiNintei", .SougouHyouteitiTuutisho.Hyou3W1_9JisedaiNintei)
                 PrintControl1.SetTableCellText("TableHyou3", "W1_9WakamonoKoyou", .SougouHyouteitiTuutisho.Hyou3W1_9WakamonoKoyou)
+                PrintControl1.SetTableCellText("TableHyou3", "W1_10SyuugyouRireki", .SougouHyouteitiTuutisho.Hyou3W1_10SyuugyouRireki)
                 PrintControl1.SetTableCellText("TableHyou3", "W1", .SougouHyouteitiTuutisho.Hyou3W1)
                 PrintControl1.SetTableCellText("TableHyou3", "W2", .SougouHyouteitiTuutisho.Hyou3W2)
                 PrintControl1.SetTableCellText("TableHyou3", "W3", .SougouHyouteitiTuutisho.Hyou3W3)
