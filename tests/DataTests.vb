@@ -232,3 +232,52 @@ Public Class DataTests
     End Sub
 
 End Class
+
+Public Class DataRulesTests
+
+    <Fact>
+    Public Sub EraDatesFollowTheEraBoundaries()
+        Dim cc As New BsCommon
+        Assert.Equal("平成31年4月30日", cc.bsWAREKI(#4/30/2019#).str年月日)
+        With cc.bsWAREKI(#5/1/2019#)
+            Assert.Equal("令和1年5月1日", .str年月日)
+            Assert.Equal("令和01年05月", .str年月)
+            Assert.Equal("R1.5.1", .strShortYMD)
+        End With
+        Assert.Equal("", cc.bsWAREKI(BsCommon.DEFF_DATE_VALUE).str年月日)       ' the "no date" value prints blank
+        Assert.Equal("令和01年05月01日", DbTools.DateTimeToGymd(#5/1/2019#))     ' 元年 as 01
+        Assert.Equal("令和06年03月期", DbTools.DateTimeToGymdKessan(#3/31/2024#))
+        Assert.Equal("令和2年1月5日", New CommonUtil().GetWareki(#1/5/2020#))
+        Assert.Equal(6, New CommonUtil().GetWarekiNen(#3/31/2024#))
+    End Sub
+
+    <Fact>
+    Public Sub AmountsAreFormattedWithThousandsSeparators()
+        Dim cu As New CommonUtil
+        For Each format As Func(Of Object, String) In {Function(o) StringTools.ToCommaFormatedString(o), Function(o) cu.ToCommaFormatedString(o)}
+            Assert.Equal("1,234,567", format(1234567L))
+            Assert.Equal("-1,234", format("-1234"))
+            Assert.Equal("0", format(0))
+            Assert.Equal("", format("abc"))
+            Assert.Equal("", format(DBNull.Value))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NullValuesFallBackToTheirDefaults()
+        Dim cc As New BsCommon
+        Assert.Equal("-", cc.bsVal(DBNull.Value, "-"))
+        Assert.Equal(7L, cc.bsVal(DBNull.Value, 7L))
+        Assert.Equal(12, cc.bsVal("12", 0))
+        Assert.Equal(-1, cc.bsVal("abc", -1))
+        Assert.Equal(BsCommon.DEFF_DATE_VALUE, cc.bsVal(DBNull.Value, BsCommon.DEFF_DATE_VALUE))
+        Assert.Equal(#3/31/2024#, cc.bsVal("2024/03/31", BsCommon.DEFF_DATE_VALUE))
+        Assert.Equal(-1L, DbTools.ToInt64(DBNull.Value, -1))
+        Assert.Equal("", DbTools.ToString(DBNull.Value))
+        Assert.Equal("NULL", DbTools.ToQuotedString(""))
+        Assert.Equal("N'O''Neil'", DbTools.ToQuotedString("O'Neil"))
+        Assert.Equal("", New CommonUtil().GetStringData(DBNull.Value))
+        Assert.Equal(0L, New CommonUtil().GetLongData(DBNull.Value))
+    End Sub
+
+End Class
