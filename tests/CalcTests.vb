@@ -119,8 +119,8 @@ Public Class CalcTests
     Public Sub KeisanY_RanksStoredReviewAgainstPositioning()
         NewDataFolder()
         InsertReview(1, 0)
-        Exec(User, "INSERT INTO DaijinChijiMaster VALUES (13, '東京都知事', '東京都')")
-        Exec(User, "INSERT INTO KoshuMaster VALUES ('01', '土木一式工事', '010', '土木', 1)")
+        ' 都道府県・工種の名前は配布のマスタ。東京都(13)の統計行だけこのテストの行に入れ替える
+        Exec(Position, "DELETE FROM tblKjkHeikin WHERE CKUCOD = 13; DELETE FROM TBLKJKJUNI WHERE CKUCOD = 13; DELETE FROM tblPosData WHERE CkuCod = 13")
         Exec(Position, "INSERT INTO tblKjkHeikin VALUES (13, 3, 1.1, 5.2, 20.1, 2.2, 150.5, 40.4, 0.3, 0.9)")
         Exec(Position, "INSERT INTO TBLKJKJUNI VALUES (13, 1, 900, -0.3, 0.9, 60, 5, 350, 68, 14, 90), " & _
                        "(13, 50, 720, 0.6, 6, 20, 2, 150, 40, 0.2, 1), (13, 100, 300, 3, 15, 7, -5, -50, -30, -5, -2)")
