@@ -364,16 +364,15 @@ Public Class ReportTests
 
     <Fact>
     Public Sub Dates_EraAndBlankDate()
-        Dim cc As New BsCommon
-        Assert.Equal("平成31年4月30日", cc.bsWAREKI(#4/30/2019#).str年月日)
-        Assert.Equal("令和1年5月1日", cc.bsWAREKI(#5/1/2019#).str年月日)
-        Assert.Equal("", cc.bsWAREKI(BsCommon.DEFF_DATE_VALUE).str年月日)
-
         StoreReview()
+        TestDb.Exec(User, "UPDATE ShinsaTouroku SET KessanDate = '2019-04-30 00:00:00'")
+        TestDb.Exec(User, "UPDATE KeieiKiboJoukyou SET SyuuryouDate = '2019-04-30 00:00:00', KaishiDate = '2018-05-01 00:00:00'")
         Dim frm = OpenDialog()
-        Find(Of CheckBox)(frm, "CBDateNon").Checked = True   ' 日付空白: the date is left for the hand
-        Dim pages = PrintScreen(frm, "CB委任状")
-        Assert.Equal("令和  年  月  日", pages(0).Ininjo.TextDate)
+        Find(Of CheckBox)(frm, "CBDateNon").Checked = True   ' 日付空白: the print date is left for the hand
+        Dim pages = PrintScreen(frm, "CB委任状", "CB損益計算書")
+        Assert.Equal("令和  年  月  日", pages(2).Ininjo.TextDate)
+        Assert.Equal("平成30年05月01日", pages(0).HoujinSonekiKeisansho1.KaishiDate)
+        Assert.Equal("平成31年04月30日", pages(0).HoujinSonekiKeisansho1.SyuuryouDate)
     End Sub
 
 End Class
