@@ -56,13 +56,20 @@ Namespace Musashi.RprtNET
                 Dim rows As Integer = Math.Max(1, CInt(Math.Floor((area.Bottom - top) / lineHeight)))
                 Dim columns As Integer = Math.Max(3, (_items.Count + rows - 1) \ rows)
                 Dim columnWidth As Single = area.Width / columns
-                ' Drawn at a point (Mono's printer Graphics draws nothing into a rectangle), cut to the column's width.
-                Dim fits As Integer = Math.Max(4, CInt((columnWidth - 10) / lineHeight))
+                ' Drawn at a point (Mono's printer Graphics draws nothing into a rectangle), cut to the column's
+                ' width: a half-width letter takes about half the line's height, a full-width one the whole.
+                Dim halves As Integer = CInt((columnWidth - 10) * 2 / lineHeight)
                 For i As Integer = 0 To _items.Count - 1
                     Dim x As Single = area.Left + 10 + columnWidth * (i \ rows)
                     Dim y As Single = top + lineHeight * (i Mod rows)
                     Dim text As String = (_items(i).Key & ": " & _items(i).Value).Replace(vbCrLf, " ")
-                    g.DrawString(If(text.Length > fits, text.Substring(0, fits), text), font, Brushes.Black, x, y)
+                    Dim n As Integer = 0, used As Integer = 0
+                    Do While n < text.Length
+                        used += If(AscW(text(n)) < 256, 1, 2)
+                        If used > halves Then Exit Do
+                        n += 1
+                    Loop
+                    g.DrawString(text.Substring(0, n), font, Brushes.Black, x, y)
                 Next
             End Using
         End Sub
