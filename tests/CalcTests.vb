@@ -11,7 +11,7 @@ Public Class CalcTests
     ''' <summary>
     ''' 標準の審査データ: 土木(10)と建築(20)を申請、売上高 2億、純資産 1億。
     ''' </summary>
-    Private Shared Sub InsertReview(ByVal code As Integer, ByVal houjinKojin As Integer)
+    Friend Shared Sub InsertReview(ByVal code As Integer, ByVal houjinKojin As Integer)
         Exec(User, String.Format("INSERT INTO ShinsaTouroku (ShinsaCode, ShinsaName, Syougou, DaihyouSei, DaihyouMei, HoujinKojin, DaijinChijiCode, KessanDate, Keisankijun, KyokaBangou) " & _
              "VALUES ({0}, '審査{0}', '株式会社テスト建設', '山田', '太郎', {1}, 13, '2024-03-31 00:00:00', 1, '012345')", code, houjinKojin))
         Lite(code, "(2,20000,18000,15000),(3,5000,4000,3000),(4,1000,1000,1000),(7,60000,55000,0),(8,200000,180000,160000)," & _
@@ -28,18 +28,18 @@ Public Class CalcTests
              "VALUES ({0},1,1,1,1,2,1, 20,1,2,2,3,0,1,100000,2,3, 1,2,10,2,0,150,10,1,10,0, 4,2,2,2,1,0)", code))
     End Sub
 
-    Private Shared Sub Lite(ByVal code As Integer, ByVal rows As String)
+    Friend Shared Sub Lite(ByVal code As Integer, ByVal rows As String)
         Exec(User, "INSERT INTO KeieiKiboJoukyou_Lite (ShinsaCode, Kanjokamoku, AtaiTouki, AtaiChoku2, AtaiChoku3) VALUES " & _
              rows.Replace("(", "(" & code & ","))
     End Sub
 
     ''' <summary>rows: (MotoukeFlag, KousyuCode, ShinseiFlg, Kijun, KijunMae, Tyokuzen3)</summary>
-    Private Shared Sub Kansei(ByVal code As Integer, ByVal rows As String)
+    Friend Shared Sub Kansei(ByVal code As Integer, ByVal rows As String)
         Exec(User, "INSERT INTO KanseiKoujidaka (ShinsaCode, MotoukeFlag, KousyuCode, ShinseiFlg, Kijun, KijunMae, Tyokuzen3) VALUES " & _
              rows.Replace("(", "(" & code & ","))
     End Sub
 
-    Private Shared Function Calculated(ByVal code As Integer) As KeisanHoujin
+    Friend Shared Function Calculated(ByVal code As Integer) As KeisanHoujin
         Dim c As KeisanHoujin = New KeisanFactory().GetKeisanClass(code)
         c.CalcALL()
         Return c

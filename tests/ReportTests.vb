@@ -29,9 +29,13 @@ Public Class ReportTests
     End Sub
 
     Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
+        CloseMessageBoxes(Messages)
+    End Sub
+
+    Friend Shared Sub CloseMessageBoxes(messages As List(Of String))
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.Close()
             End If
         Next
@@ -66,6 +70,10 @@ Public Class ReportTests
         Next
         Find(Of Button)(frm, "btmPrint").PerformClick()
         Application.DoEvents()
+        Return PreviewPages()
+    End Function
+
+    Friend Shared Function PreviewPages() As Page()
         Dim pages As Page() = {}
         For Each preview As Sinsa10PreviewForm In Previews()
             Dim n As Integer = pages.Length
@@ -75,7 +83,7 @@ Public Class ReportTests
         Return pages
     End Function
 
-    Private Shared Function Types(pages As Page(), Optional only As T = 0) As T()
+    Friend Shared Function Types(pages As Page(), Optional only As T = 0) As T()
         Dim list As New List(Of T)
         For i As Integer = 0 To pages.Length - 1
             If only = 0 OrElse pages(i).IntChouhyouType = only Then list.Add(pages(i).IntChouhyouType)
@@ -83,11 +91,11 @@ Public Class ReportTests
         Return list.ToArray()
     End Function
 
-    Private Shared Function Previews() As List(Of Sinsa10PreviewForm)
+    Friend Shared Function Previews() As List(Of Sinsa10PreviewForm)
         Return Application.OpenForms.OfType(Of Sinsa10PreviewForm)().ToList()
     End Function
 
-    Private Shared Function Member(Of M)(obj As Object, name As String) As M
+    Friend Shared Function Member(Of M)(obj As Object, name As String) As M
         Dim p As PropertyInfo = obj.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance)
         Return CType(p.GetValue(obj), M)
     End Function

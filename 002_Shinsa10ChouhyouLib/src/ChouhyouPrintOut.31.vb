@@ -108,7 +108,7 @@ Partial Public Class ChouhyouPrintOut
         Try
             db.GetDataShinsaTouroku(ShinsaCode)
             db.GetDataKanseiKoujidaka(ShinsaCode)
-            ShinsaData = db.DataShinsa10
+            Dim ShinsaData As DbTableShinsa10.TableShinsaData = db.DataShinsa10
 
             ' Pages are built only when the first entry carries a positive ShinsaCode; otherwise
             ' no page is added and no wait form appears.

@@ -132,7 +132,7 @@ Partial Public Class ChouhyouPrintOut
                         .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS固定資産 = CalcSuuti(ChartParam.CalcObj(i).KoteishisanGoukei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS流動負債 = CalcSuuti(ChartParam.CalcObj(i).RyudoFusaiGoukei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS固定負債 = CalcSuuti(ChartParam.CalcObj(i).KoteiFusaiGoukei(0))
-                        .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS利益剰余金 = CalcSuuti(ChartParam.CalcObj(i).KoteishisanGoukei(0))
+                        .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS利益剰余金 = CalcSuuti(ChartParam.CalcObj(i).RiekiJoyokinGokei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS自己資本 = CalcSuuti(ChartParam.CalcObj(i).JunShisanGoukei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS総資本当期 = CalcSuuti(ChartParam.CalcObj(i).ShisanGoukei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataSuuti(i).BS総資本前期 = CalcSuuti(ChartParam.CalcObj(i).ShisanGoukei(1))
@@ -181,7 +181,7 @@ Partial Public Class ChouhyouPrintOut
                         .KeieiJyoukyouSuiiHyou.HyouDataPsent(ii).BS固定負債 = CalcPsentB _
                             (ChartParam.CalcObj(ii).KoteiFusaiGoukei(0), ChartParam.CalcObj(ii + 1).KoteiFusaiGoukei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataPsent(ii).BS利益剰余金 = CalcPsentB _
-                            (ChartParam.CalcObj(ii).KoteishisanGoukei(0), ChartParam.CalcObj(ii + 1).KoteishisanGoukei(0))
+                            (ChartParam.CalcObj(ii).RiekiJoyokinGokei(0), ChartParam.CalcObj(ii + 1).RiekiJoyokinGokei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataPsent(ii).BS自己資本 = CalcPsentB _
                             (ChartParam.CalcObj(ii).JunShisanGoukei(0), ChartParam.CalcObj(ii + 1).JunShisanGoukei(0))
                         .KeieiJyoukyouSuiiHyou.HyouDataPsent(ii).BS総資本当期 = CalcPsentB _
