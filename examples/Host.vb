@@ -76,13 +76,13 @@ Module Host
         For Each c As Integer In codes
             out.AddChartParamCalc(factory.GetKeisanClass(c))
         Next
-        out.IsFiscalYearCheck = False
+        out.IsFiscalYearCheck = False       ' 設立1年未満ではない
         out.TargetDate = Today.ToString("yyyy年M月d日")
         ' 本体が描くグラフの代わりに空白の画像。ポジショニンググラフの地区と工種
         out.ChartParam.ChartImage = BlankChart() : out.ChartParam.ChartImage2 = BlankChart()
         out.ChartParam.ChartImage3 = BlankChart() : out.ChartParam.ChartImage4 = BlankChart()
-        out.ChartParam.TaishouChiku = out.Keisan.GetTodofukenName(CStr(db.DataShinsa10.ShinsaTouroku.DaijinChijiCode))
-        out.ChartParam.KoushuName = out.Keisan.GyoushuName(out.KoushuCode)
+        out.ChartParam.TaishouChiku = out.ChartParam.CalcObj(1).GetTodofukenName(CStr(db.DataShinsa10.ShinsaTouroku.DaijinChijiCode))
+        out.ChartParam.KoushuName = out.ChartParam.CalcObj(1).GyoushuName(out.KoushuCode)
         ' 社員年齢構成の表（本体は社員調査から作る）: ここでは技術者を5歳刻みの行（1: 20歳未満 … 12: 70歳以上、13: 計）に数え、全社（列9）と技術系（列20）へ
         Dim counts(13) As Integer
         For Each g In If(db.DataShinsa10.GijutusyaList, {}).Where(Function(x) x.NameCode <> "")
