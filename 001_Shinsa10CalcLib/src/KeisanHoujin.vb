@@ -397,31 +397,31 @@ Public Class KeisanHoujin
 
         ' Y1 純支払利息比率、売上高 0 は最も悪い値
         If uri <> 0 Then
-            nY1 = Kirisute3((ShiharaiRisoku(0) - UketoriRisokuHaitoukin(0)) / uri * 100, -0.3, 5.1)
+            nY1 = Marume3((ShiharaiRisoku(0) - UketoriRisokuHaitoukin(0)) / uri * 100, -0.3, 5.1)
         Else
             nY1 = 5.1
         End If
         ' Y2 負債回転期間
         If uri <> 0 Then
-            nY2 = Kirisute3(Fusai / (uri / 12), 0.9, 18)
+            nY2 = Marume3(Fusai / (uri / 12), 0.9, 18)
         Else
             nY2 = 18
         End If
         ' Y3 総資本売上総利益率（総資本は2期平均、3,000万円未満は3,000万円）
         Dim sisan As Double = Math.Max((ShisanGoukei(0) + ShisanGoukei(1)) / 2, 30000)
-        nY3 = Kirisute3(Uriagesorieki(0) / sisan * 100, 6.5, 63.6)
+        nY3 = Marume3(Uriagesorieki(0) / sisan * 100, 6.5, 63.6)
         ' Y4 売上高経常利益率
         If uri <> 0 Then
-            nY4 = Kirisute3(Keijorieki(0) / uri * 100, -8.5, 5.1)
+            nY4 = Marume3(Keijorieki(0) / uri * 100, -8.5, 5.1)
         Else
             nY4 = -8.5
         End If
         Calc_Y5()
         Calc_Y6()
         ' Y7 営業キャッシュフロー（2年平均、億円）
-        nY7 = Kirisute3((ToukiCash + ZenkiCash) / 2 / 100000, -10, 15)
+        nY7 = Marume3((ToukiCash + ZenkiCash) / 2 / 100000, -10, 15)
         ' Y8 利益剰余金（億円）
-        nY8 = Kirisute3(RiekiJoyokinGokei(0) / 100000, -3, 100)
+        nY8 = Marume3(RiekiJoyokinGokei(0) / 100000, -3, 100)
 
         Dim a As Double = (-0.465 * nY1) + (-0.0508 * nY2) + (0.0264 * nY3) + (0.0277 * nY4) + _
                           (0.0011 * nY5) + (0.0089 * nY6) + (0.0818 * nY7) + (0.0172 * nY8) + 0.1906
@@ -430,7 +430,7 @@ Public Class KeisanHoujin
         If nY < 0 Then nY = 0
     End Sub
 
-    Private Shared Function Kirisute3(ByVal v As Double, ByVal min As Double, ByVal max As Double) As Double
+    Private Shared Function Marume3(ByVal v As Double, ByVal min As Double, ByVal max As Double) As Double
         v = Math.Round(v, 3, MidpointRounding.AwayFromZero)
         If v > max Then v = max
         If v < min Then v = min
@@ -440,7 +440,7 @@ Public Class KeisanHoujin
     ''' <summary>Y5 自己資本対固定資産比率。固定資産 0 は純資産の符号で上限か下限。</summary>
     Protected Overridable Sub Calc_Y5()
         If KoteishisanGoukei(0) <> 0 Then
-            nY5 = Kirisute3(JunShisanGoukei(0) / KoteishisanGoukei(0) * 100, -76.5, 350)
+            nY5 = Marume3(JunShisanGoukei(0) / KoteishisanGoukei(0) * 100, -76.5, 350)
         ElseIf JunShisanGoukei(0) <= 0 Then
             nY5 = -76.5
         Else
@@ -451,7 +451,7 @@ Public Class KeisanHoujin
     ''' <summary>Y6 自己資本比率。純資産 0 は 0。</summary>
     Protected Overridable Sub Calc_Y6()
         If JunShisanGoukei(0) <> 0 Then
-            nY6 = Kirisute3(JunShisanGoukei(0) / ShisanGoukei(0) * 100, -68.6, 68.5)
+            nY6 = Marume3(JunShisanGoukei(0) / ShisanGoukei(0) * 100, -68.6, 68.5)
         Else
             nY6 = 0
         End If
