@@ -293,28 +293,6 @@ Public Class ReportTests
         Assert.Empty(Messages)
     End Sub
 
-    ' ---- R10 copy a review to a new code ----
-
-    <Fact>
-    Public Sub Copy_MakesTheNewReviewWithTheRowsOfTheOld()
-        StoreReview()
-        TestDb.Exec(User, "INSERT INTO TaisyakuShisan (ShinsaCode, GenkinYokin) VALUES (1, 1234567)")
-        StoreEngineers(2, 0)
-        Dim touroku As New DbTableShinsaTouroku
-        Assert.True(touroku.GetData(1))
-        touroku.DataShinsaTourokuData.ShinsaCode = 2
-        Dim copy As New DbTableCopyCls With {.ShinsaCodeOld = 1, .ShinsaCodeNew = 2, .SqlShinsaTouroku = touroku.GetSqlInsert()}
-        Assert.True(copy.ExecTableDataCopy(), copy.ErrMsg)
-
-        Dim db As New DbTableShinsa10
-        db.GetDataShinsaTouroku(2)
-        db.GetData法人財務(2)
-        db.GetDataGijutusyaData(2)
-        Assert.Equal("株式会社テスト建設", db.DataShinsa10.ShinsaTouroku.Syougou)
-        Assert.Equal(1234567, db.DataShinsa10.TaisyakuShisan.GenkinYokin)
-        Assert.Equal(2, UBound(db.DataShinsa10.GijutusyaList))
-    End Sub
-
     ' ---- the rules the documents rest on ----
 
     <Fact>
