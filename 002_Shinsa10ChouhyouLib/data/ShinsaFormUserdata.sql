@@ -1239,19 +1239,6 @@ CREATE TABLE IF NOT EXISTS [ChihoseibikyokuMaster] (
 );
 CREATE INDEX IF NOT EXISTS [IX_ChihoseibikyokuMaster_key] ON [ChihoseibikyokuMaster] ([ChiikiCode]);
 
--- ChiikiMaster
---   used by: DbTableChiikiMaster (DbTableChiikiMaster.vb:1, DbUser)
---   also raw SQL: CommonDbLib200908.vb:28, KeieiJikouLib.vb:25, HkdKeieiJikouLib.vb:118 (JOIN with DAIJINCHIJIMASTER)
---   MASTER 地域 (municipality): 5-digit ChiikiCode (first two digits = prefecture), ChiikiCDCode, name, kana.
---   logical key: (ChiikiCode)
-CREATE TABLE IF NOT EXISTS [ChiikiMaster] (
-    [ChiikiCode] NVARCHAR COLLATE NOCASE,
-    [ChiikiCDCode] NVARCHAR COLLATE NOCASE,
-    [ChiikiName] NVARCHAR COLLATE NOCASE,
-    [ChiikiNameKana] NVARCHAR COLLATE NOCASE,
-    [KyokuName] NVARCHAR COLLATE NOCASE -- only for CodeDataLib.GetKyokuName (master file); kept here too so both copies are identical
-);
-CREATE INDEX IF NOT EXISTS [IX_ChiikiMaster_key] ON [ChiikiMaster] ([ChiikiCode]);
 
 -- CodeKanri
 --   used by: DbTableCodeKanri (DbTableCodeKanri.vb:4)
@@ -1276,32 +1263,7 @@ CREATE TABLE IF NOT EXISTS [CodeItem] (
 );
 CREATE INDEX IF NOT EXISTS [IX_CodeItem_key] ON [CodeItem] ([CKID], [ItemNo]);
 
--- DaijinChijiMaster
---   used by: DbTableDaijinChijiMaster (DbTableDaijinChijiMaster.vb:1)
---   also raw SQL: DaijinChijiMasterLib.vb:96,141; CommonDbLib200908.vb:28, KeieiJikouLib.vb:25, HkdKeieiJikouLib.vb:118 (JOIN with CHIIKIMASTER)
---   MASTER 大臣/知事: code -> permit authority name (DaijinChijiName) and prefecture name (TodofukenName).
---   DaijinChijiCode is declared INT on purpose: callers compare it with '01', '1', 13 and SUBSTRING(ChiikiCode,1,2); an INTEGER-affinity column makes all of them match in SQLite the way SqlServerCe's implicit conversion did.
---   logical key: (DaijinChijiCode)
-CREATE TABLE IF NOT EXISTS [DaijinChijiMaster] (
-    [DaijinChijiCode] INT,
-    [DaijinChijiName] NVARCHAR COLLATE NOCASE,
-    [TodofukenName] NVARCHAR COLLATE NOCASE
-);
-CREATE INDEX IF NOT EXISTS [IX_DaijinChijiMaster_key] ON [DaijinChijiMaster] ([DaijinChijiCode]);
 
--- KoshuMaster
---   used by: DbTableKoshuMaster (DbTableKoshuMaster.vb:6)
---   also raw SQL: DbTableKanseiKoujidaka.vb:123-148 (JOIN); 001 KeisanY.vb:79,98 via DbControl (N'..' literals)
---   MASTER 工種/業種: KoshuCode 2-digit text ('01'..'29', plus the breakdown codes 31/41/51 that the combo list hides), GyoshuCode 3-digit text (KoshuCode*10, '010'..'290'), KoshuName, GyoshuName (short form), SortNo.
---   logical key: (KoshuCode)
-CREATE TABLE IF NOT EXISTS [KoshuMaster] (
-    [KoshuCode] NVARCHAR COLLATE NOCASE,
-    [KoshuName] NVARCHAR COLLATE NOCASE,
-    [GyoshuCode] NVARCHAR COLLATE NOCASE,
-    [GyoshuName] NVARCHAR COLLATE NOCASE,
-    [SortNo] INT
-);
-CREATE INDEX IF NOT EXISTS [IX_KoshuMaster_key] ON [KoshuMaster] ([KoshuCode]);
 
 -- ShikakuMaster
 --   used by: DbTableShikakuMaster (DbTableShikakuMaster.vb:7)
@@ -1344,22 +1306,11 @@ CREATE TABLE IF NOT EXISTS [ShikakuMaster] (
 );
 CREATE INDEX IF NOT EXISTS [IX_ShikakuMaster_key] ON [ShikakuMaster] ([ShikakuCode]);
 
--- YubinBangoMaster
---   used by: DbTableYubinBangoMaster (DbTableYubinBangoMaster.vb:1, DbUser)
---   MASTER 郵便番号: YubinNo -> Jusho1..3. Not called from the report code in this tree.
---   logical key: (YubinNo)
-CREATE TABLE IF NOT EXISTS [YubinBangoMaster] (
-    [YubinNo] NVARCHAR COLLATE NOCASE,
-    [Jusho1] NVARCHAR COLLATE NOCASE,
-    [Jusho2] NVARCHAR COLLATE NOCASE,
-    [Jusho3] NVARCHAR COLLATE NOCASE
-);
-CREATE INDEX IF NOT EXISTS [IX_YubinBangoMaster_key] ON [YubinBangoMaster] ([YubinNo]);
 
 
 
--- ---- master rows: the same rows stand in both files ----
-.read MasterRows.sql
+-- ---- master tables and rows that stand in both files ----
+.read Masters.sql
 
 -- 地方整備局: the bureau of each prefecture (2-digit code) for minister permits. The forms expand "整備局長" to
 -- "地方整備局長"; Hokkaido (01) is printed by the code as 北海道開発局, Okinawa has the 総合事務局.
