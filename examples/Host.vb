@@ -31,10 +31,10 @@ Module Host
         Return 1
     End Function
 
-    ''' <summary>印刷画面から開いたプレビューは閉じられるまで残る。</summary>
+    ''' <summary>印刷画面から開いたプレビュー（ライブラリのフォーム）が閉じられるまで待つ。Mono の印刷中の窓は待たない。</summary>
     Private Function ShowPreviews() As Integer
-        Do While Application.OpenForms.Count > 0
-            Application.Run(Application.OpenForms(0))
+        Do While Application.OpenForms.OfType(Of Sinsa10PreviewForm).Any()
+            Application.Run(Application.OpenForms.OfType(Of Sinsa10PreviewForm).First())
         Loop
         Return 0
     End Function
@@ -42,7 +42,7 @@ Module Host
     ''' <summary>
     ''' 本体の画面がする分だけ: 審査のデータを印刷画面（PrintOutShinseiForm.GetData）と同じに読み、帳票の Bool… フラグ
     ''' （名前は Bool を除いたもの）、計算オブジェクト、グラフの画像（空白）を渡して PrintOut する。
-    ''' codes の先頭がその審査、全部が JV の構成員と推移グラフの各年（古い順）。sim でシミュレーションモード。
+    ''' codes の先頭がその審査、全部が JV の構成員と推移グラフの各年（新しい順）。sim でシミュレーションモード。
     ''' </summary>
     Private Function Documents(ByVal codes As Integer(), ByVal names As String()) As Integer
         Dim code As Integer = codes(0)

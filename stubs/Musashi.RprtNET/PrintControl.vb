@@ -74,11 +74,13 @@ Namespace Musashi.RprtNET
             End Using
         End Sub
 
-        ' Mono's printer Graphics shows no visible area: A4's short side (1/100 inch) both ways is taken then,
-        ' which lies on the page in either orientation.
+        ' Mono's printer Graphics shows no visible area and draws in points: A4's short side (827, 1/100 inch) both
+        ' ways is taken then, drawn at 0.7 to lie on the page (595 pt wide) in either orientation.
         Private Shared Function PageArea(ByVal g As Graphics) As RectangleF
             Dim area As RectangleF = If(g Is Nothing, RectangleF.Empty, g.VisibleClipBounds)
-            Return If(area.Width > 0 AndAlso area.Height > 0, area, New RectangleF(0, 0, 827, 827))
+            If area.Width > 0 AndAlso area.Height > 0 Then Return area
+            If g IsNot Nothing Then g.Transform = New Drawing2D.Matrix(0.7F, 0, 0, 0.7F, 0, 0)
+            Return New RectangleF(0, 0, 827, 827)
         End Function
 
     End Class
