@@ -98,6 +98,8 @@ Public Class DataTests
             Assert.Equal(0L, .KanseiKoujidakaList(0).Kijun)
             Assert.Equal(400L, .KanseiKoujidakaList(0).KijunMae)
             Assert.Equal(200L, .KanseiKoujidakaList(0).Tyokuzen4)
+            Assert.Equal(0L, .MotoukeKanseiKoujidakaList(0).Kijun)       ' 元請 rows are copied and rolled forward too
+            Assert.Equal(70L, .MotoukeKanseiKoujidakaList(0).KijunMae)
             Assert.Equal("a001", .GijutusyaList(0).NameCode)
             Assert.Equal("重要な会計方針", .Tyukihyo1.Tyu1)
             Assert.Equal("佐藤花子", .Ininjou.Shimei)

@@ -255,6 +255,8 @@ Public Class ReportTests
             Assert.Equal(Format(calc.X2, "#,##0"), .Hyou2HyoutenX2)
             Assert.Equal(Format(calc.W, "#,##0"), .Hyou3HyoutenW)
             Assert.Equal("", .Hyou1SougouHyouteitiValP(1))
+            ' the whole address, as the dialog's 引用 gives it: prefecture and city from CityCode, then Address
+            Assert.Equal("〒 100-0001" & vbCrLf & "東京都千代田区千代田1-1" & vbCrLf & "株式会社テスト建設" & vbCrLf, .TextAtenaJyuusho)
         End With
         Assert.Empty(Messages)
     End Sub

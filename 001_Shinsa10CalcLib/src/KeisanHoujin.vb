@@ -1308,8 +1308,13 @@ Public Class KeisanHoujin
         End Get
     End Property
 
+    ''' <summary>住所：申請画面の引用（DbTableChiikiMaster.Get名称In都道府県）と同じく、市区町村コードの都道府県名・市区町村名を前に付ける</summary>
     Public ReadOnly Property Jusho() As String
         Get
+            Dim code As String = StringTools.ZeroUme(CityCode, 5)
+            For Each r As DataRow In New DbControl().SelectSQLRows("SELECT ChiikiCode, ChiikiName FROM ChiikiMaster")
+                If DbTools.ToString(r("ChiikiCode")) = code Then Return GetTodofukenName(Left(code, 2)) & DbTools.ToString(r("ChiikiName")) & DbTools.ToString(ShinsaItem("Address"))
+            Next
             Return DbTools.ToString(ShinsaItem("Address"))
         End Get
     End Property

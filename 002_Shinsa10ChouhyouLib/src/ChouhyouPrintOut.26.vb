@@ -179,9 +179,10 @@ Partial Public Class ChouhyouPrintOut
             Dim long合計 As Long = 0
 
             ' The ratio uses the class fields set in SetData換算後の財務諸表1, so that method has to
-            ' run first. Example: zenki 1,200,000 with 6/12 gives 600,000. The Double result
-            ' is converted to Long on assignment.
-            long換算後前期分 = CDbl(zenki) * (CDbl(int換算月数) / CDbl(int前期月数))
+            ' run first. Example: zenki 1,200,000 with 6/12 gives 600,000. The result is
+            ' truncated (前期換算（切り捨て）): 600,303 with 3/12 gives 150,075. Multiplying before
+            ' dividing keeps an exact result exact, so Fix never cuts it one below.
+            long換算後前期分 = Fix(CDbl(zenki) * CDbl(int換算月数) / CDbl(int前期月数))
             ' Example: 600,000 scaled plus konki 800,000 gives 1,400,000.
             long合計 = long換算後前期分 + konki
 
@@ -206,7 +207,7 @@ Partial Public Class ChouhyouPrintOut
             Dim long換算後前期分 As Long = 0
             Dim long合計 As Long = 0
 
-            long換算後前期分 = CDbl(zenki) * (CDbl(int換算月数) / CDbl(int前期月数))
+            long換算後前期分 = Fix(CDbl(zenki) * CDbl(int換算月数) / CDbl(int前期月数))
             long合計 = long換算後前期分 + konki
 
             RowData.ZenkiKessan = Format(zenki, "#,##0")

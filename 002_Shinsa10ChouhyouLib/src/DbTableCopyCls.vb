@@ -149,9 +149,9 @@ Public Class DbTableCopyCls
             '⑥様式第三号　審査項目等　Copy
             'ロの数値は前期データを変更してコピーコピー）
             If Me.UpdateOn = True Then
-                SQL = GetUpdateCopyKanseiKoujidaka() '経営事項審査差替にて更新
+                SQL = GetUpdateCopyKanseiKoujidaka(0).Concat(GetUpdateCopyKanseiKoujidaka(1)).ToArray() '経営事項審査差替にて更新
             Else
-                SQL = GetCopyKanseiKoujidaka()
+                SQL = GetCopyKanseiKoujidaka(0).Concat(GetCopyKanseiKoujidaka(1)).ToArray() '0：全体、1：元請
             End If
             ' The array helpers always leave a trailing Nothing element after the real statements.
             ' The length check drops it, so keep the same check in every loop over their results.
@@ -307,12 +307,12 @@ Public Class DbTableCopyCls
     ''' Multi-row pattern shared by every String()-returning helper. A failed read, zero rows or an
     ''' exception gives an empty array, and that table then adds nothing to the copy.
     ''' </summary>
-    Private Function GetCopyKanseiKoujidaka() As String()
+    Private Function GetCopyKanseiKoujidaka(ByVal MotoukeFlag As Integer) As String()
         Dim ret() As String = New String(-1) {}
         Dim kc As DbTableKanseiKoujidaka
         kc = New DbTableKanseiKoujidaka
         Try
-            If kc.GetDataList(Me.ShinsaCodeOld, 0) = True Then
+            If kc.GetDataList(Me.ShinsaCodeOld, MotoukeFlag) = True Then
                 If kc.RecCount > 0 Then
                     ' ReDim ret(n) makes n + 1 elements, indexes 0 to n, and only 0 to n - 1 are
                     ' filled. With 3 rows the array has 4 entries and the last is Nothing, which
@@ -710,14 +710,14 @@ Public Class DbTableCopyCls
     End Function
     '経表コピー　経営事項審査時
 
-    Private Function GetUpdateCopyKanseiKoujidaka() As String()
+    Private Function GetUpdateCopyKanseiKoujidaka(ByVal MotoukeFlag As Integer) As String()
         ' Same rows as GetCopyKanseiKoujidaka, but each row's sales figures move back one period
         ' so the copy is ready for the next review.
         Dim ret() As String = New String(-1) {}
         Dim kc As DbTableKanseiKoujidaka
         kc = New DbTableKanseiKoujidaka
         Try
-            If kc.GetDataList(Me.ShinsaCodeOld, 0) = True Then
+            If kc.GetDataList(Me.ShinsaCodeOld, MotoukeFlag) = True Then
                 If kc.RecCount > 0 Then
                     ReDim ret(kc.RecCount)
                     For i As Integer = 0 To kc.RecCount - 1

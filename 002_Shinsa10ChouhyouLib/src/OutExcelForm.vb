@@ -56,7 +56,7 @@ Public Class OutExcelForm
                     Throw New Exception(objExcel.ErrMsg)
                 End If
             Else
-                Throw New Exception(cc.ErrMsg)
+                Throw New Exception(fs.ErrMsg)
             End If
 
             objExcel.ExcelVisible = True

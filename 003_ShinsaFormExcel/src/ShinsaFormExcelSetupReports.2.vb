@@ -96,7 +96,7 @@ Partial Public Class ShinsaFormExcelSetupReports
             ' 処理区分は両方『000000』の場合は表示しない
             If Not (zenYMD = "000000" And shuryoYMD = "000000") Then
                 'NOTE: ND_処理区分01（コードでよい）
-                SetCellValue(sheet, My.Resources.S01_Previous_ShoriKubun01, leftZero(clsKeieiJikouLib.strctKeieiJikou.shtZenzenSyoriKubun1, 2))
+                SetCellValue(sheet, My.Resources.S01_Previous_ShoriKubun01, leftZero(clsKeieiJikouLib.strctKeieiJikou.shtZenSyoriKubun1, 2))
                 ' As with the current period, the second category is written only when it is
                 ' positive.
                 If clsKeieiJikouLib.strctKeieiJikou.shtZenSyoriKubun2 > 0 Then
