@@ -12,9 +12,9 @@ Public Class DbControl
         Return SelectSQLTable(sql).Rows
     End Function
 
-    ''' <summary>ユーザーデータの SELECT 結果（行がなくても列は揃う）</summary>
-    Public Function SelectSQLTable(ByVal sql As String) As DataTable
-        Return Fill(UserConnString, sql).Tables(0)
+    ''' <summary>ユーザーデータの SELECT 結果（行がなくても列は揃う）。値は名前と値の組で渡す（"@ShinsaCode", 1, …）</summary>
+    Public Function SelectSQLTable(ByVal sql As String, ByVal ParamArray parameters() As Object) As DataTable
+        Return Fill(UserConnString, sql, parameters).Tables(0)
     End Function
 
     ''' <summary>ポジショニングデータの SELECT 結果（Tables(0)）</summary>
@@ -22,11 +22,14 @@ Public Class DbControl
         Return Fill(PositioningConnString, sql)
     End Function
 
-    Private Shared Function Fill(ByVal connString As String, ByVal sql As String) As DataSet
+    Private Shared Function Fill(ByVal connString As String, ByVal sql As String, ByVal ParamArray parameters() As Object) As DataSet
         Dim ds As New DataSet
         Using conn As New SqlServerCe.SqlCeConnection(connString)
             conn.Open()
-            Using da As New SqlServerCe.SqlCeDataAdapter(sql, conn)
+            Using cmd As New SqlServerCe.SqlCeCommand(sql, conn), da As New SqlServerCe.SqlCeDataAdapter(cmd)
+                For i As Integer = 0 To parameters.Length - 2 Step 2
+                    cmd.Parameters.Add(CStr(parameters(i)), parameters(i + 1))
+                Next
                 da.Fill(ds)
             End Using
         End Using

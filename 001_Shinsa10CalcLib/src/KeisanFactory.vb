@@ -5,7 +5,7 @@
 Public Class KeisanFactory
     Public Function GetKeisanClass(ByVal shinsaCode As Integer) As KeisanHoujin
         Dim dt As DataTable = New DbControl().SelectSQLTable( _
-            "SELECT HoujinKojin FROM ShinsaTouroku WHERE ShinsaCode = " & shinsaCode)
+            "SELECT HoujinKojin FROM ShinsaTouroku WHERE ShinsaCode = @ShinsaCode", "@ShinsaCode", shinsaCode)
         Dim kubun As Int64 = 0
         If dt.Rows.Count > 0 Then kubun = DbTools.ToInt64(dt.Rows(0)("HoujinKojin"), 0)
         Select Case kubun

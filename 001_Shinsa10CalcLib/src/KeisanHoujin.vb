@@ -91,15 +91,15 @@ Public Class KeisanHoujin
     ''' </summary>
     Protected Sub InitTanki()
         Dim db As New DbControl
-        Dim w As String = " WHERE ShinsaCode = " & nShinsaCode
-        _ShinsaCache = db.SelectSQLTable("SELECT * FROM ShinsaTouroku" & w)
-        _KeieiKiboCache = db.SelectSQLTable("SELECT * FROM KeieiKiboJoukyou" & w)
-        _SonotaCache = db.SelectSQLTable("SELECT * FROM SonotaShinsa" & w)
-        _KojisekoCache = db.SelectSQLTable("SELECT * FROM Kojiseko" & w)
-        _KeieijokyoCache = db.SelectSQLTable("SELECT Kanjokamoku AS KANJOKAMOKU, AtaiTouki AS ATAITOUKI, AtaiChoku2 AS ATAICHOKU2, AtaiChoku3 AS ATAICHOKU3 FROM KeieiKiboJoukyou_Lite" & w & " ORDER BY Kanjokamoku")
-        _KankodakaCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 0")
-        _MotoukeCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 1")
-        _GijutushaCache = db.SelectSQLTable("SELECT * FROM Gijutusya_Lite" & w)
+        Dim w As String = " WHERE ShinsaCode = @ShinsaCode"
+        _ShinsaCache = db.SelectSQLTable("SELECT * FROM ShinsaTouroku" & w, "@ShinsaCode", nShinsaCode)
+        _KeieiKiboCache = db.SelectSQLTable("SELECT * FROM KeieiKiboJoukyou" & w, "@ShinsaCode", nShinsaCode)
+        _SonotaCache = db.SelectSQLTable("SELECT * FROM SonotaShinsa" & w, "@ShinsaCode", nShinsaCode)
+        _KojisekoCache = db.SelectSQLTable("SELECT * FROM Kojiseko" & w, "@ShinsaCode", nShinsaCode)
+        _KeieijokyoCache = db.SelectSQLTable("SELECT Kanjokamoku AS KANJOKAMOKU, AtaiTouki AS ATAITOUKI, AtaiChoku2 AS ATAICHOKU2, AtaiChoku3 AS ATAICHOKU3 FROM KeieiKiboJoukyou_Lite" & w & " ORDER BY Kanjokamoku", "@ShinsaCode", nShinsaCode)
+        _KankodakaCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 0", "@ShinsaCode", nShinsaCode)
+        _MotoukeCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 1", "@ShinsaCode", nShinsaCode)
+        _GijutushaCache = db.SelectSQLTable("SELECT * FROM Gijutusya_Lite" & w, "@ShinsaCode", nShinsaCode)
         _KoshuMasterCache = db.SelectSQLTable("SELECT GyoshuCode, GyoshuName FROM KoshuMaster")
         _KeieijokyoCache4Calc = _KeieijokyoCache.Copy()
 
@@ -1368,7 +1368,7 @@ Public Class KeisanHoujin
     ''' <summary>大臣知事コード（2桁）の都道府県名</summary>
     Public Function GetTodofukenName(ByVal code As String) As String
         Dim dt As DataTable = New DbControl().SelectSQLTable( _
-            "SELECT TodofukenName FROM DaijinChijiMaster WHERE DaijinChijiCode = " & CInt(DbTools.ToInt64(code, 0)))
+            "SELECT TodofukenName FROM DaijinChijiMaster WHERE DaijinChijiCode = @DaijinChijiCode", "@DaijinChijiCode", CInt(DbTools.ToInt64(code, 0)))
         If dt.Rows.Count = 0 Then Return ""
         Return DbTools.ToString(dt.Rows(0)("TodofukenName"))
     End Function

@@ -91,9 +91,12 @@ Namespace System.Data.SqlServerCe
             End Get
         End Property
 
-        ''' <summary>A SQLite command for the T-SQL text, inside the transaction open on this connection.</summary>
-        Friend Function NewCommand(ByVal sql As String) As SqliteCommand
+        ''' <summary>A SQLite command for the T-SQL text and its parameters, inside the transaction open on this connection.</summary>
+        Friend Function NewCommand(ByVal sql As String, ByVal parameters As SqlCeParameterCollection) As SqliteCommand
             Dim cmd As New SqliteCommand(ToSqlite(sql), Inner)
+            For Each p As SqlCeParameter In parameters
+                cmd.Parameters.AddWithValue(p.ParameterName, p.Value)
+            Next
             If Transaction IsNot Nothing AndAlso Transaction.Inner IsNot Nothing Then cmd.Transaction = Transaction.Inner
             Return cmd
         End Function
@@ -229,10 +232,7 @@ Namespace System.Data.SqlServerCe
         Private Function Run(Of T)(ByVal work As Func(Of SqliteCommand, T)) As T
             If Connection Is Nothing Then Throw New InvalidOperationException("The connection property has not been initialized.")
             Try
-                Using cmd As SqliteCommand = Connection.NewCommand(CommandText)
-                    For Each p As SqlCeParameter In Parameters
-                        cmd.Parameters.AddWithValue(p.ParameterName, p.Value)
-                    Next
+                Using cmd As SqliteCommand = Connection.NewCommand(CommandText, Parameters)
                     Return work(cmd)
                 End Using
             Catch ex As SqliteException
@@ -257,6 +257,7 @@ Namespace System.Data.SqlServerCe
 
         Private ReadOnly _sql As String
         Private ReadOnly _conn As SqlCeConnection
+        Private ReadOnly _parameters As New SqlCeParameterCollection
 
         Public Sub New()
         End Sub
@@ -266,10 +267,15 @@ Namespace System.Data.SqlServerCe
             _conn = selectConnection
         End Sub
 
+        Public Sub New(ByVal selectCommand As SqlCeCommand)
+            Me.New(selectCommand.CommandText, selectCommand.Connection)
+            _parameters = selectCommand.Parameters
+        End Sub
+
         Private Function Run(ByVal work As Func(Of SqliteDataAdapter, Integer)) As Integer
             If _conn Is Nothing Then Throw New InvalidOperationException("Fill: SelectCommand.Connection property has not been initialized.")
             Try
-                Using cmd As SqliteCommand = _conn.NewCommand(_sql), da As New SqliteDataAdapter(cmd)
+                Using cmd As SqliteCommand = _conn.NewCommand(_sql, _parameters), da As New SqliteDataAdapter(cmd)
                     Return work(da)
                 End Using
             Catch ex As SqliteException
