@@ -211,10 +211,16 @@ Public Class HostDocumentTests
                                     o.Bool経営事項審査入力データリスト = True
                                     o.Bool博士10総合評定値通知書 = True
                                     o.Bool激変緩和評点一覧 = True
+                                    o.Bool項目別シミュレーション完工高表 = True
                                 End Sub)
-        Assert.Equal({T.C_KeieijikouShinsaNyuuryokuDataList, T.C_SougouHyouteitiTuutisho, T.C_GekihenKanwaHyoutenItiran}, ReportTests.Types(pages))
+        Assert.Equal({T.C_KeieijikouShinsaNyuuryokuDataList, T.C_SougouHyouteitiTuutisho, T.C_GekihenKanwaHyoutenItiran, T.C_KoumokubetuSimuKanseikoujidakaHyou}, ReportTests.Types(pages))
+        ' 項目別シミュレーション scales a calculator of its own from the host's 200,000; the host's is left as it was
+        With pages(3).SimuKoumokubetuKanseikoujidataHyou
+            Assert.Equal({"200,000", "0", "0", "300,000", "100,000"}, { .TableRow(0).Kankoudaka, .TableRow(0).ZougenTi, .TableRow(0).Sai, .TableRow(100).Kankoudaka, .TableRow(100).ZougenTi})
+        End With
+        Assert.Equal(200000L, CLng(simulated.KankodakaCache.Select("KousyuCode = 10")(0)("KIJUN")))
         Dim rendered = HostDocumentTests.Rendered()
-        Assert.Equal({"2012経営事項審査予想データリスト.rpr", "2021総合評定値予想通知書.rpr", "2011激変緩和評点予想表.rpr"}, rendered.Select(Function(p) p("layout")))
+        Assert.Equal({"2012経営事項審査予想データリスト.rpr", "2021総合評定値予想通知書.rpr", "2011激変緩和評点予想表.rpr", "2011項目別グラフシミュレーション_完成工事高_表.rpr"}, rendered.Select(Function(p) p("layout")))
         Assert.Equal("【経営事項審査予想データリスト】", rendered(0)("TextTitle"))
         Assert.Equal("200,000", rendered(0)("TableHyou1(3,5)"))
         ' the notice: 2年平均 (200,000 + 100,000) / 2 and the simulated P

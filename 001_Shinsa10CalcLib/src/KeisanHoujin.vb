@@ -112,6 +112,18 @@ Public Class KeisanHoujin
         If DbTools.ToInt64(ShinsaItem("Keisankijun"), 1) = 2 Then _Gekihen = 2
     End Sub
 
+    ''' <summary>
+    ''' 同じ審査の別の計算クラスを、この計算クラスの数値（呼び出し側が変えたキャッシュの写し、激変緩和、申請業種）
+    ''' から始めて作る。シミュレーションで、この計算クラスを変えずに試算する。
+    ''' </summary>
+    Public Function Copy() As KeisanHoujin
+        Dim c As KeisanHoujin = New KeisanFactory().GetKeisanClass(nShinsaCode)
+        c._ShinsaCache = _ShinsaCache.Copy() : c._KeieijokyoCache = _KeieijokyoCache.Copy() : c._KankodakaCache = _KankodakaCache.Copy()
+        c._MotoukeCache = _MotoukeCache.Copy() : c._GijutushaCache = _GijutushaCache.Copy()
+        c._Gekihen = _Gekihen : c._UseKessankiHenkouValue = _UseKessankiHenkouValue : c.arrayGyoushu = CType(arrayGyoushu.Clone(), Boolean())
+        Return c
+    End Function
+
     Private Function ShinsaItem(ByVal column As String) As Object
         If _ShinsaCache Is Nothing OrElse _ShinsaCache.Rows.Count = 0 Then Return DBNull.Value
         Return _ShinsaCache.Rows(0)(column)

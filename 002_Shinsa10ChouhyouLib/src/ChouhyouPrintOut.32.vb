@@ -124,10 +124,11 @@ Partial Public Class ChouhyouPrintOut
         Dim compSimu As Shinsa10CalcLib.KeisanHoujin = Nothing
 
         Try
-            ' Outside simulation mode, two separate objects are loaded. compReal then keeps the
-            ' unscaled values that each step scales from and that Sai is measured against.
+            ' Two separate objects: in simulation mode compSimu is a copy of the host's compReal,
+            ' otherwise both are loaded. compReal then keeps the unscaled values that each step
+            ' scales from and that Sai is measured against.
             If IsSimulationMode Then
-                compSimu = compReal
+                compSimu = compReal.Copy()
             Else
                 Me.compReal = rECo.GetKeisanClass(Me.ShinsaCode)
                 compSimu = rECo.GetKeisanClass(Me.ShinsaCode)
@@ -305,7 +306,7 @@ Partial Public Class ChouhyouPrintOut
         Dim compSimu As Shinsa10CalcLib.KeisanHoujin = Nothing
         Try
             If IsSimulationMode Then
-                compSimu = compReal
+                compSimu = compReal.Copy()
             Else
                 Me.compReal = rECo.GetKeisanClass(Me.ShinsaCode)
                 compSimu = rECo.GetKeisanClass(Me.ShinsaCode)
@@ -454,7 +455,7 @@ Partial Public Class ChouhyouPrintOut
         Dim compSimu As Shinsa10CalcLib.KeisanHoujin = Nothing
         Try
             If IsSimulationMode Then
-                compSimu = compReal
+                compSimu = compReal.Copy()
             Else
                 Me.compReal = rECo.GetKeisanClass(Me.ShinsaCode)
                 compSimu = rECo.GetKeisanClass(Me.ShinsaCode)
