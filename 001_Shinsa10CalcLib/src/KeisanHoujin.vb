@@ -91,15 +91,15 @@ Public Class KeisanHoujin
     ''' </summary>
     Protected Sub InitTanki()
         Dim db As New DbControl
-        Dim w As String = " WHERE ShinsaCode = " & nShinsaCode
-        _ShinsaCache = db.SelectSQLTable("SELECT * FROM ShinsaTouroku" & w)
-        _KeieiKiboCache = db.SelectSQLTable("SELECT * FROM KeieiKiboJoukyou" & w)
-        _SonotaCache = db.SelectSQLTable("SELECT * FROM SonotaShinsa" & w)
-        _KojisekoCache = db.SelectSQLTable("SELECT * FROM Kojiseko" & w)
-        _KeieijokyoCache = db.SelectSQLTable("SELECT Kanjokamoku AS KANJOKAMOKU, AtaiTouki AS ATAITOUKI, AtaiChoku2 AS ATAICHOKU2, AtaiChoku3 AS ATAICHOKU3 FROM KeieiKiboJoukyou_Lite" & w & " ORDER BY Kanjokamoku")
-        _KankodakaCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 0")
-        _MotoukeCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 1")
-        _GijutushaCache = db.SelectSQLTable("SELECT * FROM Gijutusya_Lite" & w)
+        Dim w As String = " WHERE ShinsaCode = @ShinsaCode"
+        _ShinsaCache = db.SelectSQLTable("SELECT * FROM ShinsaTouroku" & w, "@ShinsaCode", nShinsaCode)
+        _KeieiKiboCache = db.SelectSQLTable("SELECT * FROM KeieiKiboJoukyou" & w, "@ShinsaCode", nShinsaCode)
+        _SonotaCache = db.SelectSQLTable("SELECT * FROM SonotaShinsa" & w, "@ShinsaCode", nShinsaCode)
+        _KojisekoCache = db.SelectSQLTable("SELECT * FROM Kojiseko" & w, "@ShinsaCode", nShinsaCode)
+        _KeieijokyoCache = db.SelectSQLTable("SELECT Kanjokamoku AS KANJOKAMOKU, AtaiTouki AS ATAITOUKI, AtaiChoku2 AS ATAICHOKU2, AtaiChoku3 AS ATAICHOKU3 FROM KeieiKiboJoukyou_Lite" & w & " ORDER BY Kanjokamoku", "@ShinsaCode", nShinsaCode)
+        _KankodakaCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 0", "@ShinsaCode", nShinsaCode)
+        _MotoukeCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 1", "@ShinsaCode", nShinsaCode)
+        _GijutushaCache = db.SelectSQLTable("SELECT * FROM Gijutusya_Lite" & w, "@ShinsaCode", nShinsaCode)
         _KoshuMasterCache = db.SelectSQLTable("SELECT GyoshuCode, GyoshuName FROM KoshuMaster")
         _KeieijokyoCache4Calc = _KeieijokyoCache.Copy()
 
@@ -111,6 +111,18 @@ Public Class KeisanHoujin
         ' 激変緩和の初期値は登録の計算基準（2:3年平均）
         If DbTools.ToInt64(ShinsaItem("Keisankijun"), 1) = 2 Then _Gekihen = 2
     End Sub
+
+    ''' <summary>
+    ''' 同じ審査の別の計算クラスを、この計算クラスの数値（呼び出し側が変えたキャッシュの写し、激変緩和、申請業種）
+    ''' から始めて作る。シミュレーションで、この計算クラスを変えずに試算する。
+    ''' </summary>
+    Public Function Copy() As KeisanHoujin
+        Dim c As KeisanHoujin = New KeisanFactory().GetKeisanClass(nShinsaCode)
+        c._ShinsaCache = _ShinsaCache.Copy() : c._KeieijokyoCache = _KeieijokyoCache.Copy() : c._KankodakaCache = _KankodakaCache.Copy()
+        c._MotoukeCache = _MotoukeCache.Copy() : c._GijutushaCache = _GijutushaCache.Copy()
+        c._Gekihen = _Gekihen : c._UseKessankiHenkouValue = _UseKessankiHenkouValue : c.arrayGyoushu = CType(arrayGyoushu.Clone(), Boolean())
+        Return c
+    End Function
 
     Private Function ShinsaItem(ByVal column As String) As Object
         If _ShinsaCache Is Nothing OrElse _ShinsaCache.Rows.Count = 0 Then Return DBNull.Value
@@ -1373,7 +1385,7 @@ Public Class KeisanHoujin
     ''' <summary>大臣知事コード（2桁）の都道府県名</summary>
     Public Function GetTodofukenName(ByVal code As String) As String
         Dim dt As DataTable = New DbControl().SelectSQLTable( _
-            "SELECT TodofukenName FROM DaijinChijiMaster WHERE DaijinChijiCode = " & CInt(DbTools.ToInt64(code, 0)))
+            "SELECT TodofukenName FROM DaijinChijiMaster WHERE DaijinChijiCode = @DaijinChijiCode", "@DaijinChijiCode", CInt(DbTools.ToInt64(code, 0)))
         If dt.Rows.Count = 0 Then Return ""
         Return DbTools.ToString(dt.Rows(0)("TodofukenName"))
     End Function
