@@ -1324,10 +1324,9 @@ Public Class KeisanHoujin
     Public ReadOnly Property Jusho() As String
         Get
             Dim code As String = StringTools.ZeroUme(CityCode, 5)
-            For Each r As DataRow In New DbControl().SelectSQLRows("SELECT ChiikiCode, ChiikiName FROM ChiikiMaster")
-                If DbTools.ToString(r("ChiikiCode")) = code Then Return GetTodofukenName(Left(code, 2)) & DbTools.ToString(r("ChiikiName")) & DbTools.ToString(ShinsaItem("Address"))
-            Next
-            Return DbTools.ToString(ShinsaItem("Address"))
+            Dim dt As DataTable = New DbControl().SelectSQLTable("SELECT ChiikiName FROM ChiikiMaster WHERE ChiikiCode = @ChiikiCode", "@ChiikiCode", code)
+            If dt.Rows.Count = 0 Then Return DbTools.ToString(ShinsaItem("Address"))
+            Return GetTodofukenName(Left(code, 2)) & DbTools.ToString(dt.Rows(0)("ChiikiName")) & DbTools.ToString(ShinsaItem("Address"))
         End Get
     End Property
 
