@@ -92,14 +92,15 @@ Public Class KeisanHoujin
     Protected Sub InitTanki()
         Dim db As New DbControl
         Dim w As String = " WHERE ShinsaCode = @ShinsaCode"
-        _ShinsaCache = db.SelectSQLTable("SELECT * FROM ShinsaTouroku" & w, "@ShinsaCode", nShinsaCode)
-        _KeieiKiboCache = db.SelectSQLTable("SELECT * FROM KeieiKiboJoukyou" & w, "@ShinsaCode", nShinsaCode)
-        _SonotaCache = db.SelectSQLTable("SELECT * FROM SonotaShinsa" & w, "@ShinsaCode", nShinsaCode)
-        _KojisekoCache = db.SelectSQLTable("SELECT * FROM Kojiseko" & w, "@ShinsaCode", nShinsaCode)
-        _KeieijokyoCache = db.SelectSQLTable("SELECT Kanjokamoku AS KANJOKAMOKU, AtaiTouki AS ATAITOUKI, AtaiChoku2 AS ATAICHOKU2, AtaiChoku3 AS ATAICHOKU3 FROM KeieiKiboJoukyou_Lite" & w & " ORDER BY Kanjokamoku", "@ShinsaCode", nShinsaCode)
-        _KankodakaCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 0", "@ShinsaCode", nShinsaCode)
-        _MotoukeCache = db.SelectSQLTable("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 1", "@ShinsaCode", nShinsaCode)
-        _GijutushaCache = db.SelectSQLTable("SELECT * FROM Gijutusya_Lite" & w, "@ShinsaCode", nShinsaCode)
+        Dim read = Function(sql As String) db.SelectSQLTable(sql, "@ShinsaCode", nShinsaCode)
+        _ShinsaCache = read("SELECT * FROM ShinsaTouroku" & w)
+        _KeieiKiboCache = read("SELECT * FROM KeieiKiboJoukyou" & w)
+        _SonotaCache = read("SELECT * FROM SonotaShinsa" & w)
+        _KojisekoCache = read("SELECT * FROM Kojiseko" & w)
+        _KeieijokyoCache = read("SELECT Kanjokamoku AS KANJOKAMOKU, AtaiTouki AS ATAITOUKI, AtaiChoku2 AS ATAICHOKU2, AtaiChoku3 AS ATAICHOKU3 FROM KeieiKiboJoukyou_Lite" & w & " ORDER BY Kanjokamoku")
+        _KankodakaCache = read("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 0")
+        _MotoukeCache = read("SELECT * FROM KanseiKoujidaka" & w & " AND MotoukeFlag = 1")
+        _GijutushaCache = read("SELECT * FROM Gijutusya_Lite" & w)
         _KoshuMasterCache = db.SelectSQLTable("SELECT GyoshuCode, GyoshuName FROM KoshuMaster")
         _KeieijokyoCache4Calc = _KeieijokyoCache.Copy()
 
