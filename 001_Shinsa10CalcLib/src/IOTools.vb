@@ -50,7 +50,7 @@ Public Module IOTools
         Dim value As String = ""
         Try
             ' The key is opened read-only.
-            Dim regKey As RegistryKey = Registry.CurrentUser.OpenSubKey(path, False)
+            Using regKey As RegistryKey = Registry.CurrentUser.OpenSubKey(path, False)
 
             If regKey IsNot Nothing Then
                 ' GetValue returns "" when the value name is missing.
@@ -60,6 +60,7 @@ Public Module IOTools
             ' When the key is missing, regKey is Nothing and this call throws. The exception is
             ' caught, and "" is returned.
             regKey.Close()
+            End Using
         Catch ex As Exception
             ' NOP
         End Try
@@ -77,10 +78,11 @@ Public Module IOTools
     Public Sub WriteToText(ByVal path As String, ByVal value As String, ByVal encode As Encoding, Optional ByVal append As Boolean = False)
         Try
             ' With append False, an existing file is overwritten. A missing file is created.
-            Dim sw As New StreamWriter(path, append, encode)
+            Using sw As New StreamWriter(path, append, encode)
             sw.Write(value)
 
             sw.Close()
+            End Using
         Catch ex As Exception
             ' NOP
         End Try
@@ -98,12 +100,13 @@ Public Module IOTools
         Dim value As String = ""
         Try
             ' This constructor still honours a byte order mark in the file over encode.
-            Dim sr As New StreamReader(path, encode)
+            Using sr As New StreamReader(path, encode)
 
             value = sr.ReadToEnd()
 
             sr.Close()
             sr.Dispose()
+            End Using
         Catch ex As Exception
             ' NOP
         End Try
