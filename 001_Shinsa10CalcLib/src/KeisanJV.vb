@@ -279,6 +279,8 @@ Public Class KeisanJV
                        ' Z keeps 80% of Z1 and 20% of Z2, truncated: Z1=900, Z2=1000 gives
                        ' 720+200=920.
                        arrayZ(GyoshuCode) = CType(Fix(arrayZ1(GyoshuCode) * 0.8 + arrayZ2(GyoshuCode) * 0.2), Int64) 'z計算
+                   Else
+                       arrayZ(GyoshuCode) = 0
                    End If
 
                    ' The weights sum to 1.0. P is then rounded half away from zero, so 849.5
@@ -315,6 +317,8 @@ Public Class KeisanJV
                arrayZ1(990) = Calc_Z1(990)
                If arrayZ1(990) > 0 Or arrayZ2(990) > 0 Then
                    arrayZ(990) = CType(Fix(arrayZ1(990) * 0.8 + arrayZ2(990) * 0.2), Int64) 'z計算
+               Else
+                   arrayZ(990) = 0
                End If
                ff = 0.25 * arrayX1(990) + 0.15 * X2 + 0.2 * Y + 0.25 * arrayZ(990) + 0.15 * W
 
