@@ -68,8 +68,8 @@ Public Class KeisanY
             Me._GyoushuCode = value
             ' Setting the industry code replaces the work-type code with the one looked up, so
             ' whichever setter runs last determines both values.
-            Me._KoushuCode = Me.GetKoushuCode(StringTools.ZeroUme _
-            (Me._GyoushuCode, 3))
+            Me._KoushuCode = DbTools.ToInt64(Me.GetKoushuCode(StringTools.ZeroUme _
+            (Me._GyoushuCode, 3)), 0)
         End Set
     End Property
     '工種コード "201" のゼロがなくなったので、文字にしてデータベースを検索するときのゼウヶブされて長さ３にする必要がある
@@ -79,12 +79,13 @@ Public Class KeisanY
         " SELECT GYOSHUCODE AS コード FROM KOSHUMASTER WHERE KOSHUCODE = {0} ", DbTools.ToQuotedString(code, True, True))
         Try
             Dim dr As DataRow
-            ' When several rows match, the last row read wins. Query errors are swallowed and
-            ' leave "".
+            ' When several rows match, the last row read wins. Query errors are passed on to the
+            ' caller.
             For Each dr In controler.SelectSQLRows(Sql)
                 result = DbTools.ToString(dr("コード"), "")
             Next
         Catch ex As Exception
+            Throw
         End Try
         Return result
     End Function
@@ -102,6 +103,7 @@ Public Class KeisanY
                 result = DbTools.ToString(dr("コード"), "")
             Next
         Catch ex As Exception
+            Throw
         End Try
         Return result
 
@@ -973,9 +975,16 @@ Public Class KeisanY
 
         Me._PositionCache = controler.SelectSQLtoPositioning(Sql1).Tables(0)
         Dim dtrow1 As DataRow
-        ' Rows are appended. Nothing in this class clears the lists, so each Calc that reaches
-        ' CachePosition adds its rows again. All seven lists stay the same length and
+        ' The lists are cleared first, so each Calc that reaches CachePosition holds only its
+        ' own rows. All seven lists stay the same length and
         ' index-aligned per peer.
+        Me._lstPositionP.Clear()
+        Me._lstPositionX1.Clear()
+        Me._lstPositionX2.Clear()
+        Me._lstPositionY.Clear()
+        Me._lstPositionZ.Clear()
+        Me._lstPositionW.Clear()
+        Me._lstPositionKankodaka.Clear()
         For Each dtrow1 In Me._PositionCache.Rows
 
             Me._lstPositionP.Add(DbTools.ToInt64(dtrow1.Item("SgoHtn"), 0))
