@@ -3,13 +3,6 @@ Imports System.Windows.Forms
 Public Module ShellTools
 
     ''' <summary>
-    ''' This is a single shared field, so only one modal run can be tracked at a time.
-    ''' </summary>
-    Private WithEvents p As Process
-
-    Private ExitFlg As Boolean = False
-
-    ''' <summary>
     ''' プログラムを実行する。
     ''' 戻り値には正常に実行されたかの成否が返される。
     ''' </summary>
@@ -20,7 +13,8 @@ Public Module ShellTools
         Try
             ' Process.Start with a single string goes through the shell, so a document path opens
             ' in its associated program.
-            System.Diagnostics.Process.Start(task)
+            Using started As Process = System.Diagnostics.Process.Start(task)
+            End Using
             ret = True
 
         Catch ex As Exception
@@ -39,12 +33,13 @@ Public Module ShellTools
     Public Function ShellExecuteModal(ByVal task As String, ByVal oya As Form, Optional ByVal hikisu As String = "") As Boolean
         Dim ret As Boolean = False
 
-        p = New Process()
+        Dim proc As New Process()
+        Dim runExited As Boolean = False
         Try
-            With p
-                AddHandler .Exited, AddressOf ProcessOnExit
+            With proc
+                AddHandler .Exited, Sub(s, e) runExited = True
                 .EnableRaisingEvents = True
-                ' Exited is raised on the form's thread, so ProcessOnExit runs only inside
+                ' Exited is raised on the form's thread, so the handler runs only inside
                 ' Application.DoEvents below.
                 .SynchronizingObject = oya
                 .StartInfo.FileName = task
@@ -57,10 +52,10 @@ Public Module ShellTools
 
             ' Resetting the flag after Start still comes before the handler can run, because the
             ' handler is queued to this thread.
-            ExitFlg = False
+            runExited = False
             ' The loop polls every 500 ms and pumps messages, so the disabled form still repaints
             ' and Exited can be delivered.
-            While Not ExitFlg
+            While Not runExited
                 Threading.Thread.Sleep(500)
                 Application.DoEvents()
             End While
@@ -71,15 +66,11 @@ Public Module ShellTools
             MsgBox(task & "の処理に失敗しました", MsgBoxStyle.Critical, Application.ProductName)
         Finally
             ' Finally also runs when Start fails, so the form is always re-enabled.
-            p.Dispose()
+            proc.Dispose()
             oya.Enabled = True
             oya.Activate()
         End Try
 
         Return ret
     End Function
-
-    Private Sub ProcessOnExit(ByVal sender As Object, ByVal e As EventArgs)
-        ExitFlg = True
-    End Sub
 End Module
