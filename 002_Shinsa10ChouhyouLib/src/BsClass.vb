@@ -84,14 +84,14 @@ Public Class BsFile
         Return buf
     End Function
     Public Function PutFile(ByVal strFileName As String, ByVal strText As String) As Boolean
-        Dim writer As System.IO.StreamWriter
+        Dim writer As System.IO.StreamWriter = Nothing
 
         Try
 
             Dim DirName As String = GetFilePathName(strFileName)
 
             ' The folder is made first because StreamWriter fails when the folder is missing.
-            If Not DirExist(DirName) Then
+            If DirName <> strFileName AndAlso Not DirExist(DirName) Then
                 If Not CreateDir(DirName) Then
                     Throw New Exception(DirName & "が作成できません。")
                 End If
@@ -105,17 +105,23 @@ Public Class BsFile
             Return True
         Catch ex As Exception
             ErrMsg = ex.Message
+            If writer IsNot Nothing Then
+                Try
+                    writer.Close()
+                Catch
+                End Try
+            End If
             Return False
         End Try
     End Function
     Public Function PutAddFile(ByVal strFileName As String, ByVal strText As String) As Boolean
-        Dim writer As System.IO.StreamWriter
+        Dim writer As System.IO.StreamWriter = Nothing
 
         Try
 
             Dim DirName As String = GetFilePathName(strFileName)
 
-            If Not DirExist(DirName) Then
+            If DirName <> strFileName AndAlso Not DirExist(DirName) Then
                 If Not CreateDir(DirName) Then
                     Throw New Exception(DirName & "が作成できません。")
                 End If
@@ -130,6 +136,12 @@ Public Class BsFile
             Return True
         Catch ex As Exception
             ErrMsg = ex.Message
+            If writer IsNot Nothing Then
+                Try
+                    writer.Close()
+                Catch
+                End Try
+            End If
             Return False
         End Try
     End Function
@@ -178,8 +190,8 @@ Public Class BsFile
     Public Function GetFileName(ByVal strFullPathName As String) As String
         Dim bf As String = ""
         Try
-            ' Joins the two helpers; "C:\a\b.txt" gives "b" & "." & "txt", or "b.txt".
-            bf = GetFilePathFileName(strFullPathName) & "." & GetFilePathExpName(strFullPathName)
+            ' Takes the part after the last backslash; "C:\a\b.txt" gives "b.txt".
+            bf = strFullPathName.Substring(strFullPathName.LastIndexOf("\") + 1)
         Catch ex As Exception
             ErrMsg = ex.Message
         Finally
