@@ -42,7 +42,7 @@ Public Class BsSqlSrvCe
             If OpenConn() Then
                 SqlCeConn = _conn
             Else
-                SqlCeConn = Nothing
+                Throw New Exception(ErrMsg)
             End If
         Catch ex As Exception
             Throw ex
@@ -297,6 +297,7 @@ Public Class BsSqlSrvCe
                 con = SqlCeConn()
                 tran = con.BeginTransaction()
                 com = con.CreateCommand()
+                com.Transaction = tran
                 Try
                     For i = 1 To UBound(strExecSQL)
                         If strExecSQL(i).Length > 0 Then
@@ -337,6 +338,7 @@ Public Class BsSqlSrvCe
             tran = con.BeginTransaction()
             'パラメーターのテスト
             com = New SqlServerCe.SqlCeCommand(strSQL, con)
+            com.Transaction = tran
             com.CommandTimeout = Me._CommandTimeout
             For i = 0 To dt.Rows.Count - 1
                 com.Parameters.Clear()

@@ -219,6 +219,9 @@ Namespace System.Data.SqlServerCe
         Public Property CommandText As String = ""
         Public Property CommandTimeout As Integer
         Public Property Connection As SqlCeConnection
+        ' SQLite runs every command on a connection inside its open transaction, so this names the
+        ' transaction that the command joins but doesn't choose it.
+        Public Property Transaction As SqlCeTransaction
         Public ReadOnly Property Parameters As New SqlCeParameterCollection
 
         Public Sub New()
