@@ -19,8 +19,8 @@ Partial Public Class ChouhyouPrintOut
 
     ''' <summary>
     ''' Fills the management-status analysis application on the current page. Nothing is written
-    ''' unless the analysis record exists (ShinsaCode &gt; 0). Any exception is swallowed, so the
-    ''' page keeps whatever fields were set before the failure.
+    ''' unless the analysis record exists (ShinsaCode &gt; 0). Any exception is passed on to the
+    ''' caller.
     ''' </summary>
     Private Sub SetData経営状況分析申請書()
         Dim Cls経営状況分析申請書 As New Cls経営状況分析申請書
@@ -214,7 +214,7 @@ Partial Public Class ChouhyouPrintOut
 
         Catch ex As Exception
             '処理終了
-            Return
+            Throw ex
         Finally
             Cls経営状況分析申請書 = Nothing
         End Try
@@ -242,8 +242,8 @@ Partial Public Class ChouhyouPrintOut
     '経営規模等評価申請書1
     Private Sub GetData経営規模等評価申請書1()
         ' Appends one portrait page for the business-scale evaluation application and leaves it
-        ' blank for the fill step. Errors propagate to the caller, unlike the analysis application
-        ' fill, which swallows them.
+        ' blank for the fill step. Errors propagate to the caller, as in the analysis application
+        ' fill.
         Const NEXT_PAGE As Integer = 1                              'ページのカウンタ
 
         Dim ClsKeikakuteyoushinseisho As New Cls経営規模等評価申請書1
