@@ -270,7 +270,7 @@ Partial Public Class ChouhyouPrintOut
             ' 配列添字
 
             For i = 1 To UBound(ShinsaData.GijutusyaList)
-                If (y > iGyomax) Then
+                If (y > iGyomax) And iPageNo < iPagemax Then
                     Exit For
                 End If
                 k = i - 1 + (iPageNo - 1) * iGyomax
@@ -291,7 +291,7 @@ Partial Public Class ChouhyouPrintOut
                         End If
 
                         ' Only staff with neither qualification code set ("-1", "0" or empty) are
-                        ' printed. y stops the loop after 20.
+                        ' printed. y stops the loop after 20 on pages before the last.
                         If (strShikakuCode1 = "-1" Or strShikakuCode1 = "0" Or strShikakuCode1 = "") And _
                         (strShikakuCode2 = "-1" Or strShikakuCode2 = "0" Or strShikakuCode2 = "") Then
                             y = y + 1
