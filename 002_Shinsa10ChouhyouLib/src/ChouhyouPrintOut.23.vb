@@ -443,7 +443,7 @@ Partial Public Class ChouhyouPrintOut
                         End If
 
                         Dim strTmp As String
-                        For cnt As Integer = (intLineMax * (intP - 1)) To (intLineMax * intP)
+                        For cnt As Integer = (intLineMax * (intP - 1)) To (intLineMax * intP) - 1
                             strTmp = ""
                             If cnt < lstTsuban.Count Then
                                 ' The number shown wraps every 30, with 0 shown as 30. For
