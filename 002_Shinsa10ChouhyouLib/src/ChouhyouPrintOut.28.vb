@@ -530,7 +530,7 @@ Partial Public Class ChouhyouPrintOut
                                 ' Document codes are shifted up by one slot, so code 0 marks
                                 ' Maru(1).
                                 Dim itemIndex As Integer = Me.ShinsaData.HenkotodokeList(i).ShoruiCode
-                                If itemIndex <= 14 Then
+                                If itemIndex < 14 Then
                                     .HenkouTodokedesho.Maru(itemIndex + 1) = "○"
                                 End If
                             End If
