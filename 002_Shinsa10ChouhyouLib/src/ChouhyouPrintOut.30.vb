@@ -283,7 +283,7 @@ Partial Public Class ChouhyouPrintOut
                 If isUp = True Then
                     ret = (nVal - nMin) * intLineMaxSize / amari
                 Else
-                    ret = (nVal - nMax) * intLineMaxSize / amari
+                    ret = (nMax - nVal) * intLineMaxSize / amari
                 End If
             Else
                 ret = 0
