@@ -104,6 +104,7 @@ Partial Public Class ChouhyouPrintOut
 
         Dim outData As New Cls経審の総合診断
         Dim db As New DbTableShinsa10
+        Dim frmWait As WaitForm = Nothing
 
         Try
             db.GetDataShinsaTouroku(ShinsaCode)
@@ -116,7 +117,7 @@ Partial Public Class ChouhyouPrintOut
 
                 Dim intWork As Integer
                 Dim i As Integer
-                Dim frmWait As New WaitForm
+                frmWait = New WaitForm
                 frmWait.ProgressBar1.Minimum = 0
                 frmWait.ProgressBar1.Maximum = UBound(ShinsaData.KanseiKoujidakaList) - 1
                 frmWait.Show()
@@ -196,6 +197,10 @@ Partial Public Class ChouhyouPrintOut
             Throw ex
 
         Finally
+            If frmWait IsNot Nothing Then
+                frmWait.Close()
+                frmWait = Nothing
+            End If
             db = Nothing
             outData = Nothing
 
