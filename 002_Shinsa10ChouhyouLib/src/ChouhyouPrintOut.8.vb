@@ -387,9 +387,8 @@ Partial Public Class ChouhyouPrintOut
                 PrintDataYoko(intArrCnt).SougouHyouteitiTuutisho.Hyou5EigyouKyashuFurouZenki = KanmaNum(clsParent.ZenkiCash, True)
 
             Catch ex As Exception
-                ' The exception passes up to the outer handler below. That handler ends the method
-                ' quietly, so the caller gets no error and the page keeps whatever fields were set
-                ' before the failure.
+                ' The exception passes up to the outer handler below. That handler passes it on to
+                ' the caller, and the page keeps whatever fields were set before the failure.
                 Throw ex
             Finally
                 ' Cleared in Finally so the reference is released on both the normal and the
@@ -398,7 +397,8 @@ Partial Public Class ChouhyouPrintOut
             End Try
 
         Catch ex As Exception
-            ' 処理を止めるだけならそのまま終了
+            ' 呼び出し元へ例外を返す
+            Throw
         Finally
             clsKeisan = Nothing
         End Try
@@ -502,7 +502,7 @@ Partial Public Class ChouhyouPrintOut
             SetData激変緩和評点一覧()
 
         Catch ex As Exception
-            ' Unlike SetData総合評定値通知書, a failure here reaches the caller. By then the new page has
+            ' As in SetData総合評定値通知書, a failure here reaches the caller. By then the new page has
             ' already been appended and left partly filled.
             Throw ex
         Finally
