@@ -718,7 +718,7 @@ Partial Public Class ChouhyouPrintOut
         Try
 
             ' If GetData throws, DataKigyou keeps whatever it held before this call.
-            Call DbTable企業.GetData(KigyouCode)
+            Get企業情報 = DbTable企業.GetData(KigyouCode)
             DataKigyou = DbTable企業.DataKigyouData
         Catch ex As Exception
 
