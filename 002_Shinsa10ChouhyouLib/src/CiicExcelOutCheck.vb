@@ -333,7 +333,6 @@ Public Class CiicExcelOutCheck
             Else
                 MessageBox.Show("株主資本等変動計算書の" & C_Shitei2 & "行目の項目名称が見つかりませんでした。" & vbCrLf &
                                 "空白にして出力します。")
-                strctSumData.TateKamoku1 = ""
                 strctSumData.TateKamoku2 = ""
             End If
         End With
@@ -2017,6 +2016,7 @@ Public Class CiicExcelOutCheck
 
             ' 固定負債
             '貸借対照表
+            v = ""
             If .DataTaisyakuHusaiJunshisanData.Kotei_HikiatekinMei IsNot Nothing Then
                 v = .DataTaisyakuHusaiJunshisanData.Kotei_HikiatekinMei.Replace("・・・", "")
                 v = v.Replace("引当金", "")
@@ -2046,6 +2046,7 @@ Public Class CiicExcelOutCheck
             ' 純資産の部
             ' 株主資本
             ' 準備金の名称のチェック
+            v = ""
             If .DataTaisyakuHusaiJunshisanData.JunbikinMei IsNot Nothing Then
                 ' The placeholder and the "準備金" suffix are stripped, so only a distinguishing word
                 ' left in front counts as a name.
@@ -2055,6 +2056,7 @@ Public Class CiicExcelOutCheck
             JudgeData4("貸借対照表", "株主資本　準備金の名称", v, .DataTaisyakuHusaiJunshisanData.Junbikin)
 
             ' その他の利益剰余金の内訳　積立金
+            v = ""
             If .DataTaisyakuHusaiJunshisanData.TumitatekinMei IsNot Nothing Then
                 ' The placeholder and the "積立金" suffix are stripped in the same way before the
                 ' name check.
