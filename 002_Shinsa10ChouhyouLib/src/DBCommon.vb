@@ -80,6 +80,7 @@ Public Class DBCommon
 
     Public Overridable Property CommandTimeout() As Integer
         Get
+            Return _CommandTimeout
         End Get
         Set(ByVal value As Integer)
             Try
@@ -326,7 +327,7 @@ Public Class DBCommon
                 strAnd = " and "
             End If
             '   SQLインジェクション対応
-            _WhereString = _WhereString & strAnd & " " & colName & strFugou & "'" & strVal.Replace("'", "") & "'"
+            _WhereString = _WhereString & strAnd & " " & colName & strFugou & "'" & hc.bsVal(strVal, "").Replace("'", "") & "'"
 
         Catch ex As Exception
 
@@ -398,7 +399,7 @@ Public Class DBCommon
                 strAnd = " and "
             End If
             '   SQLインジェクション対応
-            _HavingString = _HavingString & strAnd & " " & colName & strFugou & "'" & strVal.Replace("'", "") & "'"
+            _HavingString = _HavingString & strAnd & " " & colName & strFugou & "'" & hc.bsVal(strVal, "").Replace("'", "") & "'"
 
         Catch ex As Exception
 
@@ -626,7 +627,7 @@ Public Class DBCommon
                 strAnd = ","
             End If
 
-            _ValueString = _ValueString & strAnd & " " & colName & "='" & strVal.Replace("'", "") & "'"
+            _ValueString = _ValueString & strAnd & " " & colName & "='" & hc.bsVal(strVal, "").Replace("'", "") & "'"
         Catch ex As Exception
 
         End Try
