@@ -275,9 +275,9 @@ Public Class DbTableGijutusya
                         Dim GijutusyaKbn As String = bsVal(db.TableSet.Rows(i)("GijutusyaKbn"), "")
                         Select Case bsVal(db.TableSet.Rows(i)("GijutusyaKbn"), "")
                             Case "", "0"
-                                ' Unlike GetData, the points are not padded here, so the text
-                                ' width varies: 5 gives "CPD:5", 12 gives "CPD:12".
-                                DataGijutusyaList(i).KbnCPDLevel = "CPD:" & bsVal(db.TableSet.Rows(i)("CPDPoints"), 0).ToString
+                                ' As in GetData, the points are padded to two characters:
+                                ' 5 gives "CPD: 5", 12 gives "CPD:12".
+                                DataGijutusyaList(i).KbnCPDLevel = "CPD:" & (Microsoft.VisualBasic.Right("  " & bsVal(db.TableSet.Rows(i)("CPDPoints"), 0).ToString, 2))
                                 DataGijutusyaList(i).KbnCPDLevel = DataGijutusyaList(i).KbnCPDLevel & "-                "
                                 DataGijutusyaList(i).CPDpts = bsVal(db.TableSet.Rows(i)("CPDPoints"), 0).ToString
                             Case "1"
@@ -288,7 +288,7 @@ Public Class DbTableGijutusya
                                 DataGijutusyaList(i).KbnCPDLevel = "      -L:" & sLevelTyuukyuBasic & ", " & sLevelHajimeteKyoshuu
                             Case "2"
                                 'Basic
-                                DataGijutusyaList(i).KbnCPDLevel = "CPD:" & bsVal(db.TableSet.Rows(i)("CPDPoints"), 0).ToString
+                                DataGijutusyaList(i).KbnCPDLevel = "CPD:" & (Microsoft.VisualBasic.Right("  " & bsVal(db.TableSet.Rows(i)("CPDPoints"), 0).ToString, 2))
                                 DataGijutusyaList(i).CPDpts = bsVal(db.TableSet.Rows(i)("CPDPoints"), 0).ToString
                                 'Add
                                 sLevelTyuukyuBasic = bsVal(db.TableSet.Rows(i)("GinouLevel"), 0)
