@@ -124,9 +124,9 @@ Public Class DbTableKanseiKoujidaka
             SqlWhere += "  kan.ShinsaCode AS  ShinsaCode "
             SqlWhere += " ,kan.ShinseiFlg AS  ShinseiFlg "
             SqlWhere += " ,kan.MotoukeFlag AS  MotoukeFlag "
-            ' KousyuCode comes from kan, not kou, so it is NULL for work types that have no saved
-            ' row.
-            SqlWhere += " ,kan.KousyuCode AS  KousyuCode "
+            ' KousyuCode comes from kou, not kan, so it is set even for work types that have no
+            ' saved row.
+            SqlWhere += " ,kou.GyoshuCode AS  KousyuCode "
             SqlWhere += " ,kan.Tyokuzen4 AS Tyokuzen4 "
             SqlWhere += " ,kan.Tyokuzen3 AS Tyokuzen3 "
             SqlWhere += " ,kan.KijunMae AS KijunMae "
