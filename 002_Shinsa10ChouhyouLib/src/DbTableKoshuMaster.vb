@@ -169,12 +169,13 @@ Public Class DbTableKoshuMaster
                     With DataKoshuMasterData
                         .KoshuCode = cc.bsVal(db.TableSet.Rows(0)("KoshuCode"), "")
                         .KoshuName = cc.bsVal(db.TableSet.Rows(0)("KoshuName"), "")
+                        .GyoshuCode = cc.bsVal(db.TableSet.Rows(0)("GyoshuCode"), "")
                         .GyoshuName = cc.bsVal(db.TableSet.Rows(0)("GyoshuName"), "")
                         .SortNo = cc.bsVal(db.TableSet.Rows(0)("SortNo"), 0)
                     End With
 
-                    ' This method does not assign GyoshuCode, so that field keeps its value
-                    ' from an earlier call.
+                    ' This method assigns every field of DataKoshuMasterData, including
+                    ' GyoshuCode.
                     ret = DataKoshuMasterData.KoshuName
                 End If
             End If
