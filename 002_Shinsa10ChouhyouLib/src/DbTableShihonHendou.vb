@@ -136,9 +136,11 @@ Public Class DbTableShihonHendou
     ''' <returns>取得できたらTrue</returns>
     ''' <remarks></remarks>
     Public Function GetDataList(ByVal ShinsaCode As Integer) As Boolean
-        ' A failed or empty query leaves DataShihonHendouDataList and RecCount as they were, so
-        ' rows from an earlier ShinsaCode can remain.
+        ' The list and RecCount are reset first, so a failed or empty query leaves no rows from an
+        ' earlier ShinsaCode.
         GetDataList = False
+        RecCount = 0
+        ReDim DataShihonHendouDataList(0)
 
         Try
             With db

@@ -92,6 +92,8 @@ Public Class DbTableShihonHendouTate
     ''' <remarks></remarks>
     Public Function GetDataList(ByVal ShinsaCode As Integer) As Boolean
         GetDataList = False
+        RecCount = 0
+        ReDim DataShihonHendouTateDataList(0)
 
         Try
             With db
