@@ -125,8 +125,8 @@ Public Class DbTableShikakuMaster
     ''' works before GetData has run.
     ''' </summary>
     Public Function GetShikakuName(ByVal ShikakuCode As String) As String
-        ' An unknown code and a failed query both return an empty string, and ErrMsg is not
-        ' set in either case.
+        ' An unknown code and a failed query both return an empty string; ErrMsg is set only
+        ' when the query fails.
         GetShikakuName = ""
 
         Try
@@ -141,6 +141,7 @@ Public Class DbTableShikakuMaster
             End If
 
         Catch ex As Exception
+            ErrMsg = ex.Message
         End Try
     End Function
 
