@@ -448,6 +448,8 @@ Public Class DbTableShinsaTouroku
             db.AddUpdate("Choku3", DataShinsaTourokuData.Choku3)
             db.AddUpdate("Keisankijun", DataShinsaTourokuData.Keisankijun)
             db.AddUpdate("KeiyakugoVE", DataShinsaTourokuData.KeiyakugoVE)
+            db.AddUpdate("Kessanki", DataShinsaTourokuData.Kessanki)
+            db.AddUpdate("KessankiTo", DataShinsaTourokuData.KessankiTo)
             ' KoushinDate is always stamped with the current time. Any value in
             ' DataShinsaTourokuData.KoushinDate is ignored.
             db.AddUpdate("KoushinDate", Now())
@@ -500,6 +502,8 @@ Public Class DbTableShinsaTouroku
             db.AddInsert("Choku3", DataShinsaTourokuData.Choku3)
             db.AddInsert("Keisankijun", DataShinsaTourokuData.Keisankijun)
             db.AddInsert("KeiyakugoVE", DataShinsaTourokuData.KeiyakugoVE)
+            db.AddInsert("Kessanki", DataShinsaTourokuData.Kessanki)
+            db.AddInsert("KessankiTo", DataShinsaTourokuData.KessankiTo)
             ' The insert also stamps KoushinDate with the current time instead of the structure's
             ' value.
             db.AddInsert("KoushinDate", Now())
