@@ -74,7 +74,11 @@ Public Class ExecLib
             ' first, then the Workbooks collection, then the application, so Quit runs with no
             ' open book.
             If Not IsNothing(objWorkBook) Then
-                objWorkBook.Close(False)
+                Try
+                    objWorkBook.Close(False)
+                Catch exClose As Exception
+                    ErrMsg = exClose.Message
+                End Try
                 If Marshal.IsComObject(objWorkBook) Then Marshal.ReleaseComObject(objWorkBook)  'ワークブックを解放
                 objWorkBook = Nothing
             End If
@@ -232,7 +236,7 @@ Public Class ExecLib
             SelectSheet(ToSheetName)
             objActSheet.Range(ToCellStart & ":" & ToCellEnd).PasteSpecial()
         Catch ex As Exception
-
+            ErrMsg = ex.Message
         End Try
     End Sub
 
@@ -364,10 +368,12 @@ Public Class ExecLib
         CopySheet = False
         Try
 
-            AddSheet(strToSheetname)
+            If Not AddSheet(strToSheetname) Then Exit Function
             ' The same addresses are used on both sides, so the block keeps its position, e.g. A1
             ' to H40 lands at A1:H40.
+            ErrMsg = Nothing
             CopyCells(strFromSheetname, RangeStart, RangeEnd, strToSheetname, RangeStart, RangeEnd)
+            If Not IsNothing(ErrMsg) Then Exit Function
             SelectSheet(strToSheetname)
             CopySheet = True
 
@@ -387,7 +393,7 @@ Public Class ExecLib
         Try
             ' Whole rows are copied, which carries row heights; column widths do not come across,
             ' so the loop copies them one column at a time.
-            AddSheet(strToSheetname)
+            If Not AddSheet(strToSheetname) Then Exit Function
             CopyRow(strFromSheetname, RowStart, RowEnd, strToSheetname, RowStart, RowEnd)
 
             ' GetColWidth and SetColWidth act on objActSheet, hence the sheet switch on every
