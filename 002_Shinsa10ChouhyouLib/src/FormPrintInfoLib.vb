@@ -66,12 +66,15 @@ Public Class FormPrintInfoLib
     End Function
 
     ''' <summary>
-    ''' The existence check goes through GetPrintInfo, so strctPrintInfo is overwritten with the
-    ''' stored values before the save. An existing key is updated, and a new key is inserted.
+    ''' The existence check goes through GetPrintInfo, which loads strctPrintInfo; the values
+    ''' passed in are kept and saved. An existing key is updated, and a new key is inserted.
     ''' </summary>
     Public Sub SetFormPrintInfo(ByRef _PrintInfo As PrintInfo)
         Try
-            If GetPrintInfo(_PrintInfo.intShinsaCode) Then
+            Dim savedInfo As PrintInfo = _PrintInfo
+            Dim blnExists As Boolean = GetPrintInfo(_PrintInfo.intShinsaCode)
+            _PrintInfo = savedInfo
+            If blnExists Then
                 UpdateFormPrintInfo(_PrintInfo)
             Else
                 InsertFormPrintInfo(_PrintInfo)
