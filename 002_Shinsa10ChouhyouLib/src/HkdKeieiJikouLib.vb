@@ -188,6 +188,7 @@ Public Class HkdKeieiJikouLib
                     strctKeieiJikou.strKyokaDateD = commonCls.bsWAREKI(.DataKeieiKiboJoukyouData.KyokaDate).strDay
                     strctKeieiJikou.shtZenDaijinChijiCode = commonCls.bsVal(.DataKeieiKiboJoukyouData.ZenDaijinChijiCode, -1S)
                     strctKeieiJikou.shtZenIppanTokusyu = commonCls.bsVal(.DataKeieiKiboJoukyouData.ZenIppanTokusyu, 0S)
+                    strctKeieiJikou.shtZenKousyuCode = commonCls.bsVal(.DataKeieiKiboJoukyouData.ZenKousyuCode, 0S)
                     strctKeieiJikou.strZenKyokaBangou = .DataKeieiKiboJoukyouData.ZenKyokaBangou
                     strctKeieiJikou.strZenKyokaDateY = commonCls.bsWAREKI(.DataKeieiKiboJoukyouData.ZenKyokaDate).WarekiNen
                     strctKeieiJikou.strZenKyokaDateM = commonCls.bsWAREKI(.DataKeieiKiboJoukyouData.ZenKyokaDate).strMonth
@@ -253,6 +254,7 @@ Public Class HkdKeieiJikouLib
                     strctKeieiJikou.lRieki = .DataKeieiKiboJoukyouData.Rieki
                     strctKeieiJikou.lKijunRieki = .DataKeieiKiboJoukyouData.KijunRieki
                     strctKeieiJikou.lZenKijunRieki = .DataKeieiKiboJoukyouData.ZenKijunRieki
+                    strctKeieiJikou.lKijunGenkasyoukyaku = .DataKeieiKiboJoukyouData.KijunGenkasyoukyaku
                     strctKeieiJikou.lZenKijunGenkasyoukyaku = .DataKeieiKiboJoukyouData.ZenKijunGenkasyoukyaku
                     strctKeieiJikou.shtGijutuSyokuin = commonCls.bsVal(.DataKeieiKiboJoukyouData.GijutuSyokuin, -1S)
                     strctKeieiJikou.shtBunsekiKikan = commonCls.bsVal(.DataKeieiKiboJoukyouData.BunsekiKikan, -1S)
