@@ -117,7 +117,7 @@ Public Class MasterDbLib
     Public Function GetDataSet() As Boolean
 
         Dim DS As New DataSet()       '空のデータセット作成
-        Dim DA As New SqlCeDataAdapter()
+        Dim DA As SqlCeDataAdapter = Nothing
         Dim blnRet As Boolean = False
 
         Try
@@ -131,6 +131,10 @@ Public Class MasterDbLib
         Catch ex As Exception
             ErrMsg = ex.Message
         Finally
+            If DA IsNot Nothing Then
+                If DA.SelectCommand IsNot Nothing Then DA.SelectCommand.Dispose()
+                DA.Dispose()
+            End If
             DA = Nothing
         End Try
 
@@ -155,6 +159,7 @@ Public Class MasterDbLib
             ErrMsg = ex.Message
             Throw ex
         Finally
+            Cmd.Dispose()
             Cmd = Nothing
         End Try
 
@@ -179,6 +184,7 @@ Public Class MasterDbLib
             ErrMsg = ex.Message
             Throw ex
         Finally
+            Cmd.Dispose()
             Cmd = Nothing
         End Try
 

@@ -118,7 +118,7 @@ Public Class ShinsaDbLib
     Public Function GetDataSet() As Boolean
 
         Dim DS As New DataSet()       '空のデータセット作成
-        Dim DA As New SqlCeDataAdapter()
+        Dim DA As SqlCeDataAdapter = Nothing
         Dim blnRet As Boolean = False
 
         Try
@@ -132,6 +132,10 @@ Public Class ShinsaDbLib
         Catch ex As Exception
             ErrMsg = ex.Message
         Finally
+            If DA IsNot Nothing Then
+                If DA.SelectCommand IsNot Nothing Then DA.SelectCommand.Dispose()
+                DA.Dispose()
+            End If
             DA = Nothing
         End Try
 
@@ -156,6 +160,7 @@ Public Class ShinsaDbLib
             ErrMsg = ex.Message
             Throw ex
         Finally
+            Cmd.Dispose()
             Cmd = Nothing
         End Try
 
@@ -180,6 +185,7 @@ Public Class ShinsaDbLib
             ErrMsg = ex.Message
             Throw ex
         Finally
+            Cmd.Dispose()
             Cmd = Nothing
         End Try
 

@@ -258,31 +258,27 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeDataAdapter
         Implements IDisposable
 
-        Private ReadOnly _sql As String
-        Private ReadOnly _conn As SqlCeConnection
-        Private ReadOnly _parameters As New SqlCeParameterCollection
+        Public Property SelectCommand As SqlCeCommand
 
         Public Sub New()
         End Sub
 
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As SqlCeConnection)
-            _sql = selectCommandText
-            _conn = selectConnection
+            Me.New(New SqlCeCommand(selectCommandText, selectConnection))
         End Sub
 
         Public Sub New(ByVal selectCommand As SqlCeCommand)
-            Me.New(selectCommand.CommandText, selectCommand.Connection)
-            _parameters = selectCommand.Parameters
+            Me.SelectCommand = selectCommand
         End Sub
 
         Private Function Run(ByVal work As Func(Of SqliteDataAdapter, Integer)) As Integer
-            If _conn Is Nothing Then Throw New InvalidOperationException("Fill: SelectCommand.Connection property has not been initialized.")
+            If SelectCommand Is Nothing OrElse SelectCommand.Connection Is Nothing Then Throw New InvalidOperationException("Fill: SelectCommand.Connection property has not been initialized.")
             Try
-                Using cmd As SqliteCommand = _conn.NewCommand(_sql, _parameters), da As New SqliteDataAdapter(cmd)
+                Using cmd As SqliteCommand = SelectCommand.Connection.NewCommand(SelectCommand.CommandText, SelectCommand.Parameters), da As New SqliteDataAdapter(cmd)
                     Return work(da)
                 End Using
             Catch ex As SqliteException
-                Throw New SqlCeException(ex.Message & " [ " & _sql & " ]", ex)
+                Throw New SqlCeException(ex.Message & " [ " & SelectCommand.CommandText & " ]", ex)
             End Try
         End Function
 
