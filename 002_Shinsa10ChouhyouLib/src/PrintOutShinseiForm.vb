@@ -419,6 +419,9 @@ Public Class PrintOutShinseiForm
 
     Private Sub CB工事種類別完成工事高_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB工事種類別完成工事高.CheckedChanged
         CB申請者工事種類別完工高.Enabled = CB工事種類別完成工事高.Checked
+        If CB申請者工事種類別完工高.Enabled = False Then
+            CB申請者工事種類別完工高.Checked = False
+        End If
     End Sub
 
     Private Sub CB技術者名簿_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB技術者名簿.CheckedChanged
@@ -691,7 +694,7 @@ Public Class PrintOutShinseiForm
             ProgressBar1.Visible = False
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Information, Me.AppName)
+            Throw
         End Try
     End Sub
 
