@@ -193,7 +193,7 @@ Partial Public Class Sinsa10PreviewForm
                         PrintControl1.SetTableCellText("TableHyou1", pos, 12, IIf(bunsi = 0 And Not .Gyoushu(i), "", ToCommaFormatedString(bunsi)))
 
                         bunsi = .Z(Index)
-                        PrintControl1.SetTableCellText("TableHyou1", pos, 13, IIf(bunsi = 0 And Not .Gyoushu(i), "", ToCommaFormatedString(bunsi)))
+                        PrintControl1.SetTableCellText("TableHyou1", pos, 13, IIf(bunsi = 0 And Not .Gyoushu(Index), "", ToCommaFormatedString(bunsi)))
 
                     End If
                     ' The row advances for every code, including the blank 990 row, so each row
