@@ -169,6 +169,7 @@ Partial Public Class Sinsa10PreviewForm
                 X(8) = x1 - sX
                 Y(8) = y1 - sY
 
+                Pen1.Dispose()
                 Pen1 = New System.Drawing.Pen(Color.Black, 3) ' 幅3の黒の色をペン
                 ' The outline is drawn after the circles and spokes so the 3-wide line sits on
                 ' top. The closing segment from 8 to 1 completes the shape.
@@ -211,10 +212,11 @@ Partial Public Class Sinsa10PreviewForm
                 g.DrawString("⑦", p2, Brushes.Black, X(2) - (w * 2.5), Y(2) - (h))
                 g.DrawString("⑧", p2, Brushes.Black, X(3) - (w * 2.5), Y(3) - (h * 2.5))
                 g.DrawString("①", p2, Brushes.Black, X(4) - (w * 1.2), Y(4) - (h * 2.2))
-                g.DrawString("②", p2, Brushes.Black, X(5) - (h * 0.2), Y(5) - (h * 2.5))
+                g.DrawString("②", p2, Brushes.Black, X(5) - (w * 0.2), Y(5) - (h * 2.5))
                 g.DrawString("③", p2, Brushes.Black, X(6) + (w * 0.2), Y(6) - (h))
                 g.DrawString("④", p2, Brushes.Black, X(7) + (w * 0.2), Y(7) + (h * 0.2))
                 g.DrawString("⑤", p2, Brushes.Black, X(8) - (w * 1.2), Y(8) + (h * 0.5))
+                p2.Dispose()
 
             End With
 
