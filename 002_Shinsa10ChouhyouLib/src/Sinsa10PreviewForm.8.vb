@@ -12,7 +12,7 @@ Partial Public Class Sinsa10PreviewForm
     Private Sub SetRep項目別グラフシミュレーション_完成工事高_表()
 
         ' Any exception ends the filling where it happens. Cells already set keep their values,
-        ' later ones are not written, and the caller gets no error.
+        ' later ones are not written, and the exception reaches the caller.
         Try
 
 
@@ -84,7 +84,7 @@ Partial Public Class Sinsa10PreviewForm
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -152,7 +152,7 @@ Partial Public Class Sinsa10PreviewForm
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -223,7 +223,7 @@ Partial Public Class Sinsa10PreviewForm
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -262,11 +262,12 @@ Partial Public Class Sinsa10PreviewForm
                 img = Image.FromStream(PrintData(intIndex).SimuKoumokubetuGraph.ChartImage)
 
                 g.DrawImage(img, rect.Left, rect.Top)
+                img.Dispose()
 
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -304,12 +305,13 @@ Partial Public Class Sinsa10PreviewForm
                 img = Image.FromStream(PrintData(intIndex).HyoutenPositioningGraph.ChartImage)
 
                 g.DrawImage(img, rect.Left, rect.Top)
+                img.Dispose()
 
 
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -372,11 +374,12 @@ Partial Public Class Sinsa10PreviewForm
                 img = Image.FromStream(PrintData(intIndex).NenjiHyoutenSuiiGraph.ChartImage)
 
                 g.DrawImage(img, rect.Left, rect.Top)
+                img.Dispose()
 
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -421,11 +424,12 @@ Partial Public Class Sinsa10PreviewForm
 
                 img = Image.FromStream(PrintData(intIndex).KeieiJyoukyouSuiiGraph.ChartImage)
                 g.DrawImage(img, rect.Left, rect.Top)
+                img.Dispose()
 
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
