@@ -14,15 +14,15 @@ Partial Public Class Sinsa10PreviewForm
     'プレビュー時にREPファイル（帳票の設定ファイル）にデータをセット
     '***************************************************************************
     Private Sub SetRep経営状況推移表()
-        ' Fills the trend table for the current page. Any exception ends the fill silently.
+        ' Fills the trend table for the current page. Any exception ends the fill and reaches the caller.
         ' Cells set before the failing call keep their new values, and later cells stay as the
         ' layout has them.
         Try
             ' Maps a period number to its value column in Table1. Each period takes two
             ' columns: the value, and one to the right, the comparison with the previous
             ' period. For example, period 3 goes to column 6 and its comparison to column 7.
-            ' Entry 0 is never read because periods are numbered from 1. A sixth period would
-            ' index past the end and stop the fill.
+            ' Entry 0 is never read because periods are numbered from 1. As on the trend graphs,
+            ' at most five periods are printed.
             Dim tbl列() As Integer = {0, 2, 4, 6, 8, 10}
             Dim intDataNo As Integer
 
@@ -37,6 +37,7 @@ Partial Public Class Sinsa10PreviewForm
                 ' The loop starts at 1, so element 0 of HyouDataSuuti is never printed. An
                 ' array whose upper bound is 0 or less leaves all period columns untouched.
                 For intDataNo = 1 To UBound(.KeieiJyoukyouSuiiHyou.HyouDataSuuti)
+                    If intDataNo > 5 Then Exit For
 
                     '各項目
 
@@ -83,6 +84,7 @@ Partial Public Class Sinsa10PreviewForm
                 ' Periods without an entry keep the comparison cells the layout has. Element 0
                 ' is skipped here too.
                 For intDataNo = 1 To UBound(.KeieiJyoukyouSuiiHyou.HyouDataPsent)
+                    If intDataNo > 5 Then Exit For
 
                     '各項目
 
@@ -120,6 +122,7 @@ Partial Public Class Sinsa10PreviewForm
             End With
 
         Catch ex As Exception
+            Throw ex
         Finally
         End Try
 
@@ -184,6 +187,10 @@ Partial Public Class Sinsa10PreviewForm
                 g2.DrawImage(img2, txtrect2.Left, txtrect2.Top)
                 g3.DrawImage(img3, txtrect3.Left, txtrect3.Top)
                 g4.DrawImage(img4, txtrect4.Left, txtrect4.Top)
+                img.Dispose()
+                img2.Dispose()
+                img3.Dispose()
+                img4.Dispose()
 
                 ' Table1 is addressed as (row, column), with rows 1 to 13. Columns 1 to 10
                 ' hold the offices and columns 12 to 21 the structural department, so column
@@ -235,7 +242,7 @@ Partial Public Class Sinsa10PreviewForm
 
     ''' <summary>
     ''' Fills the first income-statement page, from sales down to operating profit. Unlike the
-    ''' trend table and chart, errors here reach the caller.
+    ''' chart, errors here reach the caller.
     ''' </summary>
     Private Sub SetRep法人_損益計算書1()
         Try
