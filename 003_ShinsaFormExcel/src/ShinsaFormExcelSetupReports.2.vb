@@ -51,7 +51,7 @@ Partial Public Class ShinsaFormExcelSetupReports
             If clsKeieiJikouLib.strctKeieiJikou.shtZenDaijinChijiCode >= 0 Then
                 SetCellValue(sheet, My.Resources.S01_Previous_DaijinChijiCode, leftZero(clsKeieiJikouLib.strctKeieiJikou.shtZenDaijinChijiCode, 2))
                 SetCellValue(sheet, My.Resources.S01_Previous_IppanTokutei, clsKeieiJikouLib.strctKeieiJikou.shtZenIppanTokusyu)
-                SetCellValue(sheet, My.Resources.S01_Previous_KyokaNendo, leftZero(clsKeieiJikouLib.strctKeieiJikou.strZenKyokaDateY, 2))
+                SetCellValue(sheet, My.Resources.S01_Previous_KyokaNendo, cc.ConvKyokaNenToKyokaNendo(clsKeieiJikouLib.strctKeieiJikou.strZenKyokaDateY, clsKeieiJikouLib.strctKeieiJikou.strZenKyokaDateM, clsKeieiJikouLib.strctKeieiJikou.strZenKyokaDateD))
                 ' ※7/2追加
                 ' 許可番号
                 SetCellValue(sheet, My.Resources.S01_Previous_KyokaBangou, leftZero(clsKeieiJikouLib.strctKeieiJikou.strZenKyokaBangou, 6))

@@ -48,7 +48,7 @@ Partial Public Class ShinsaFormExcelSetupReports
                 strCityCode = leftZero(rstKeiei.strctKeieiJikou.shtZenDaijinChijiCode, 2)
                 SetCellValue(sheet, My.Resources.S05_Previous_ShinseijiDaijinChijiCode, strCityCode)
                 SetCellValue(sheet, My.Resources.S05_Previous_IppanTokutei, rstKeiei.strctKeieiJikou.shtZenIppanTokusyu)
-                SetCellValue(sheet, My.Resources.S05_Previous_KyokaNendo, leftZero(rstKeiei.strctKeieiJikou.strZenKyokaDateY, 2))
+                SetCellValue(sheet, My.Resources.S05_Previous_KyokaNendo, cc.ConvKyokaNenToKyokaNendo(rstKeiei.strctKeieiJikou.strZenKyokaDateY, rstKeiei.strctKeieiJikou.strZenKyokaDateM, rstKeiei.strctKeieiJikou.strZenKyokaDateD))
                 SetCellValue(sheet, My.Resources.S05_Previous_KyokaBangou, leftZero(rstKeiei.strctKeieiJikou.strZenKyokaBangou, 6))
                 SetCellValue(sheet, My.Resources.S05_Previous_KyokaYMD, joinYMD(rstKeiei.strctKeieiJikou.strZenKyokaDateY, rstKeiei.strctKeieiJikou.strZenKyokaDateM, rstKeiei.strctKeieiJikou.strZenKyokaDateD))
             End If
