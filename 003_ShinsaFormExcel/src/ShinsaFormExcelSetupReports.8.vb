@@ -117,9 +117,9 @@ Partial Public Class ShinsaFormExcelSetupReports
             If tyukihyo2.DataTyukihyo2Data.Kaikeikansanin = 1 Then
                 If foundTorihikisaki AndAlso torihikisaki.ChkTorihikiData(tempInt) Then
 
-                    ' Zokusei goes to S07_10_0_1 in this branch, so S07_10_1_1 keeps the blank
+                    ' Zokusei goes to S07_10_1_1 in this branch, so S07_10_0_1 keeps the blank
                     ' written above.
-                    SetCellValue(sheet, My.Resources.S07_10_0_1, torihikisaki.DataTyukiTorihikiDataList(tempInt).Zokusei)
+                    SetCellValue(sheet, My.Resources.S07_10_1_1, torihikisaki.DataTyukiTorihikiDataList(tempInt).Zokusei)
                     SetCellValue(sheet, My.Resources.S07_10_1_2, torihikisaki.DataTyukiTorihikiDataList(tempInt).Meisyou)
                     SetCellValue(sheet, My.Resources.S07_10_1_3, torihikisaki.DataTyukiTorihikiDataList(tempInt).Giketuken)
                     SetCellValue(sheet, My.Resources.S07_10_1_4, torihikisaki.DataTyukiTorihikiDataList(tempInt).KankeiNaiyou)
