@@ -131,6 +131,7 @@ Public Class ShinsaFormExeclMainForm
         Catch excpt As Exception
             Throw (excpt)
         Finally
+            ofd.Dispose()
             ofd = Nothing
         End Try
 
