@@ -78,6 +78,7 @@ Public Class DataTests
     Public Sub ReviewIsCopiedToANewCodeRolledForward()
         NewDataFolder()
         AddReview(101)
+        Exec(User, "UPDATE ShinsaTouroku SET Kessanki = 12, KessankiTo = '2024-03-31 00:00:00' WHERE ShinsaCode = 101")
         Dim touroku As New DbTableShinsaTouroku
         Assert.True(touroku.GetData(101), touroku.ErrMsg)
         touroku.DataShinsaTourokuData.ShinsaCode = 102
@@ -94,6 +95,8 @@ Public Class DataTests
         Assert.True(db.GetData(102), db.ErrMsg)
         With db.DataShinsa10
             Assert.Equal("第13期", .ShinsaTouroku.ShinsaName)
+            Assert.Equal(12, .ShinsaTouroku.Kessanki)                    ' 決算期 is carried over as it was, not rolled forward
+            Assert.Equal(#3/31/2024#, .ShinsaTouroku.KessankiTo)
             Assert.Equal(#4/1/2024#, .KeieiKiboJoukyou.KaishiDate)
             Assert.Equal(0L, .KanseiKoujidakaList(0).Kijun)
             Assert.Equal(400L, .KanseiKoujidakaList(0).KijunMae)
