@@ -327,6 +327,32 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub PageSplitting_CPDAndContinuedEmploymentRosters()
+        StoreReview()
+        ' 1-20 without a qualification (1 point each) fill the CPD roster's one page; 21-32 are qualified, 21-23 with 5 points.
+        ' 1-17 and 31-32 are in continued employment: 17 rows a page, numbered by position in groups of 30.
+        For i As Integer = 1 To 32
+            TestDb.Exec(User, String.Format("INSERT INTO Gijutusya (ShinsaCode, NameCode, GijutusyaName, Birthday, ShikakuCode1, GijutusyaKbn, CPDPoints, KeizokuKoyou) " &
+                                            "VALUES (1, '{0:000}', '技術者{0:00}', '1970-04-10 00:00:00', '{1}', '0', {2}, {3})",
+                                            i, If(i <= 20, "", "111"), If(i <= 20, 1, If(i <= 23, 5, 0)), If(i <= 17 OrElse i >= 31, 1, 0)))
+        Next
+        Dim pages = PrintScreen(OpenDialog(), "CB継続雇用制度の適用を受けている技術職員名簿", "CB通番にページ挿入", "CBCPD単位を取得した取得技術者名簿")
+        Dim kinds = Types(pages)
+        With pages(Array.IndexOf(kinds, T.C_CPDsyutokuGijutuShaMeibo)).CPDsyutokuGijutuShaMeibo
+            Assert.Equal("20", .totalCPD_NoLicense)
+            Assert.Equal("15", .totalCPD_OnLicense)
+            Assert.Equal("35", .totalCPD)
+        End With
+        Dim first = Array.IndexOf(kinds, T.C_KeizokukoyouGijutusha)
+        Assert.Equal(2, Types(pages, T.C_KeizokukoyouGijutusha).Length)
+        Assert.Equal(17, pages(first).KeizokuGijutushaMeibo.lstTsuuban.Count)
+        Assert.Equal("1-17", pages(first).KeizokuGijutushaMeibo.lstTsuuban(16))
+        Assert.Equal("2-1", pages(first + 1).KeizokuGijutushaMeibo.lstTsuuban(0))
+        Assert.Equal("2-2", pages(first + 1).KeizokuGijutushaMeibo.lstTsuuban(1))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub HoujinKojin_SoleProprietorGetsItsOwnStatements()
         StoreReview(houjinKojin:=1)
         TestDb.Exec(User, "INSERT INTO KojinTaisyakuShisan (ShinsaCode, GenkinYokin) VALUES (1, 7654321)")
