@@ -78,7 +78,7 @@ CREATE TABLE IF NOT EXISTS [ShinseiSettei] (
 CREATE INDEX IF NOT EXISTS [IX_ShinseiSettei_key] ON [ShinseiSettei] ([ShinsaCode]);
 
 -- Tekisei
---   used by: DbTableTekisei (DbTable.2.vb:5)
+--   used by: DbTableTekisei (DbTableTekiseiTyukihyo.vb:5)
 --   適正審査 header (customer, period, firm, person). Read only.
 --   logical key: (ShinsaCode)
 CREATE TABLE IF NOT EXISTS [Tekisei] (
@@ -1101,7 +1101,7 @@ CREATE TABLE IF NOT EXISTS [SonotaShinsa] (
 CREATE INDEX IF NOT EXISTS [IX_SonotaShinsa_key] ON [SonotaShinsa] ([ShinsaCode]);
 
 -- Tyukihyo1
---   used by: DbTableTyukihyo1 (DbTable.2.vb:91)
+--   used by: DbTableTyukihyo1 (DbTableTekiseiTyukihyo.vb:91)
 --   注記表 1 (free text notes + 手形割引/譲渡 amounts).
 --   logical key: (ShinsaCode)
 CREATE TABLE IF NOT EXISTS [Tyukihyo1] (
@@ -1132,7 +1132,7 @@ CREATE TABLE IF NOT EXISTS [Tyukihyo1] (
 CREATE INDEX IF NOT EXISTS [IX_Tyukihyo1_key] ON [Tyukihyo1] ([ShinsaCode]);
 
 -- Tyukihyo2
---   used by: DbTableTyukihyo2 (DbTable.2.vb:298)
+--   used by: DbTableTyukihyo2 (DbTableTekiseiTyukihyo.vb:298)
 --   注記表 2 (free text notes).
 --   logical key: (ShinsaCode)
 CREATE TABLE IF NOT EXISTS [Tyukihyo2] (
