@@ -56,10 +56,6 @@ Public Module IOTools
                 ' GetValue returns "" when the value name is missing.
                 value = regKey.GetValue(key, "")
             End If
-
-            ' When the key is missing, regKey is Nothing and this call throws. The exception is
-            ' caught, and "" is returned.
-            regKey.Close()
             End Using
         Catch ex As Exception
             ' NOP
@@ -81,7 +77,6 @@ Public Module IOTools
             Using sw As New StreamWriter(path, append, encode)
             sw.Write(value)
 
-            sw.Close()
             End Using
         Catch ex As Exception
             ' NOP
@@ -104,8 +99,6 @@ Public Module IOTools
 
             value = sr.ReadToEnd()
 
-            sr.Close()
-            sr.Dispose()
             End Using
         Catch ex As Exception
             ' NOP
