@@ -295,7 +295,7 @@ Public Class HostDocumentTests
                                     o.Bool項目別シミュレーション自己資本グラフ = True
                                 End Sub)
         Assert.Equal({T.C_KoumokubetuSimuKanseikoujidakaHyou, T.C_KoumokubetuSimuGijutushaShikakuSuuHyou, T.C_KoumokubetuSimuJikoShihonGakuHyou,
-                      T.C_KoumokubetuSimuKanseikoujidakaGraph, T.C_KoumokubetuSimuKanseikoujidakaGraph, T.C_KoumokubetuSimuKanseikoujidakaGraph}, ReportTests.Types(pages))
+                      T.C_KoumokubetuSimuKanseikoujidakaGraph, T.C_KoumokubetuSimuGijutushaShikakuSuuGraph, T.C_KoumokubetuSimuJikoShihonGakuGraph}, ReportTests.Types(pages))
         ' the same edits made by hand on a calculator of the review, each followed by CalcALL
         Dim calc = CalcTests.Calculated(1)
         Dim realP As Long = calc.P(10)

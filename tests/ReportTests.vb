@@ -168,9 +168,16 @@ Public Class ReportTests
         StoreReview()
         TestDb.Exec(User, "INSERT INTO TaisyakuShisan (ShinsaCode, GenkinYokin, UketoriTegata) VALUES (1, 1234567, 0)")
         TestDb.Exec(User, "INSERT INTO SonekiKeisanSyo (ShinsaCode, KanseiKouji, KengyouUriage, Uriagedaka) VALUES (1, 500000, 20000, 520000)")
-        Dim pages = PrintScreen(OpenDialog(), "CB貸借対照表", "CB損益計算書")
+        ' 換算後の財務諸表: a 6-month base period after a 6-month prior period (review 2) takes all of the prior
+        TestDb.Exec(User, "UPDATE KeieiKiboJoukyou SET KansanZaimuFlag = 1, SyoriKubun1 = 1, KijunKessan = 6, ZenKijunKessan = 6; UPDATE ShinsaTouroku SET Choku2 = 2")
+        TestDb.Exec(User, "INSERT INTO SonekiKeisanSyo (ShinsaCode, KanseiKouji) VALUES (2, 300000)")
+        Dim pages = PrintScreen(OpenDialog(), "CB貸借対照表", "CB損益計算書", "CB換算後の財務諸表")
         Assert.Equal({T.C_HoujinTaishakuTaishouHyou1, T.C_HoujinTaishakuTaishouHyou2, T.C_HoujinTaishakuTaishouHyou3, T.C_HoujinTaishakuTaishouHyou4,
-                      T.C_HoujinSonekiKeisansho1, T.C_HoujinSonekiKeisansho2}, Types(pages))
+                      T.C_HoujinSonekiKeisansho1, T.C_HoujinSonekiKeisansho2, T.C_KansangonoZaimuShohyou1, T.C_KansangonoZaimuShohyou2}, Types(pages))
+        With pages(6).KansangonoZaimuShohyou1
+            Assert.Equal("6", .ZenkiKansanGaku)
+            Assert.Equal({"300,000", "300,000", "500,000", "800,000"}, { .Uriage(1).ZenkiKessan, .Uriage(1).ZenkiKansanKirisute, .Uriage(1).ToukiKessan, .Uriage(1).KansanKekka})
+        End With
         Assert.Equal("株式会社テスト建設", pages(0).HoujinTaishakuTaishouHyou1.Kaisyamei)
         Assert.Equal("1,234,567", pages(0).HoujinTaishakuTaishouHyou1.Genkinyokin)
         Assert.Equal("0", pages(0).HoujinTaishakuTaishouHyou1.UketoriTegata)
@@ -181,8 +188,15 @@ Public Class ReportTests
     <Fact>
     Public Sub PrintScreen_ApplicationForms()
         StoreReview()
-        Dim pages = PrintScreen(OpenDialog(), "CB委任状", "CB経営規模等評価申請書")
-        Assert.Equal({T.C_Ininjou, T.C_KeieikiboHyoukaShinseisho1, T.C_KeieikiboHyoukaShinseisho2}, Types(pages))
+        ' 12-month periods; 980 takes in 970, which has no 元請 row
+        TestDb.Exec(User, "INSERT INTO Kojiseko (ShinsaCode, ToukiFromYMD, ToukiToYMD, Choku2FromYMD, Choku2ToYMD) " &
+                          "VALUES (1, '2023-04-01 00:00:00', '2024-03-31 00:00:00', '2022-04-01 00:00:00', '2023-03-31 00:00:00')")
+        CalcTests.Kansei(1, "(0,980,1,5000,3000,0),(0,970,1,1000,1000,0),(1,980,1,4000,2000,0)")
+        Dim pages = PrintScreen(OpenDialog(), "CB委任状", "CB経営規模等評価申請書", "CB工事種類別完成工事高")
+        Assert.Equal({T.C_Ininjou, T.C_KeieikiboHyoukaShinseisho1, T.C_KeieikiboHyoukaShinseisho2, T.C_KoujishuruibetuKanseikoujidaka}, Types(pages))
+        With pages(3).KoujishuruibetuKanseikoujidaka.KoujiData(5)
+            Assert.Equal({"980", "6000", "4000"}, {String.Concat(.GyousyuCode), String.Concat(.Kouji), String.Concat(.MotoukeKouji)})
+        End With
         With pages(0).Ininjo
             Assert.Equal("鈴木行政書士事務所", .Jimusyo)
             Assert.Equal("TEL 03-5555-6666  FAX 03-5555-7777", .TelFax)

@@ -90,7 +90,7 @@ Partial Public Class ChouhyouPrintOut
             PrintDataYoko(intPageNumberYoko).Landscape = True
 
             ' 書類タイプ
-            PrintDataYoko(intPageNumberYoko).IntChouhyouType = ChouhyouType.C_KoumokubetuSimuKanseikoujidakaGraph
+            PrintDataYoko(intPageNumberYoko).IntChouhyouType = ChouhyouType.C_KoumokubetuSimuJikoShihonGakuGraph
 
 
             ' レポートファイル名取得

@@ -191,7 +191,7 @@ Partial Public Class ChouhyouPrintOut
                         lTmp = Me.ShinsaData.MotoukeKanseiKoujidakaList(iMotoukeKojiPos1).KijunMae
                         lTmp2 = Me.ShinsaData.MotoukeKanseiKoujidakaList(iMotoukeKojiPos1).Tyokuzen3
                         If KoushuData.KoushuCode = "980" Then
-                            If i980KojiPos3 >= 0 Then
+                            If i980KojiPos4 >= 0 Then
                                 lFinalGaku += Me.ShinsaData.MotoukeKanseiKoujidakaList(i980KojiPos4).Kijun
                                 lTmp += Me.ShinsaData.MotoukeKanseiKoujidakaList(i980KojiPos4).KijunMae
                                 lTmp2 += Me.ShinsaData.MotoukeKanseiKoujidakaList(i980KojiPos4).Tyokuzen3

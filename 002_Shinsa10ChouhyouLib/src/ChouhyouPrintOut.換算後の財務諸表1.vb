@@ -29,9 +29,10 @@ Partial Public Class ChouhyouPrintOut
                 If Me.ShinsaData.KeieiKiboJoukyou.ShinsaCode > 0 Then
                     int前期月数 = Me.ShinsaData.KeieiKiboJoukyou.ZenKijunKessan
                     int決算月数 = Me.ShinsaData.KeieiKiboJoukyou.KijunKessan
-                    ' Example: prior period 12 months and base period 6 months give 6 months,
-                    ' so prior amounts are scaled by 6/12.
-                    int換算月数 = int前期月数 - int決算月数
+                    ' The prior period makes up the base period to 12 months. Example: prior
+                    ' period 12 months and base period 6 months give 6 months, so prior amounts
+                    ' are scaled by 6/12; prior and base periods of 6 months scale by 6/6.
+                    int換算月数 = 12 - int決算月数
                 End If
 
                 ' SetCalcData divides by int前期月数, and a zero ratio makes every scaled amount

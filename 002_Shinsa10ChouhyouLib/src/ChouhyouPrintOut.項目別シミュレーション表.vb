@@ -604,7 +604,7 @@ Partial Public Class ChouhyouPrintOut
             ReDim Preserve PrintDataYoko(intPageNumberYoko)
 
             PrintDataYoko(intPageNumberYoko).Landscape = True
-            PrintDataYoko(intPageNumberYoko).IntChouhyouType = ChouhyouStruct.ChouhyouType.C_KoumokubetuSimuKanseikoujidakaGraph
+            PrintDataYoko(intPageNumberYoko).IntChouhyouType = ChouhyouStruct.ChouhyouType.C_KoumokubetuSimuGijutushaShikakuSuuGraph
 
             PrintDataYoko(intPageNumberYoko).ReportFileName = c.GetChouhyouTypeToReportFileName(PrintDataYoko(intPageNumberYoko).IntChouhyouType)
 

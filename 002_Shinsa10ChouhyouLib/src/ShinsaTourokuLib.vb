@@ -171,6 +171,7 @@ Public Class ShinsaTourokuLib
         Catch ex As Exception
             Throw ex
         Finally
+            cDB.CONN.Dispose()
             cDB = Nothing
             cUtil = Nothing
 
